@@ -1,0 +1,71 @@
+Imports PROJECT.Profile
+
+Module MdlSettings
+
+    ' The screen now open in frmMain, by its name without "frm" (see disposeall).
+    Public Actfrm As String
+
+    ' The gateway account and the bunch size, read from Profile.xml by ReadConfig.
+    Public UserId As String
+    Public Password As String
+    Public SenderId As String
+    Public NOOFTHREAD As Integer
+
+    Private ReadOnly Property ProfilePath() As String
+        Get
+            Return IO.Path.Combine(Application.StartupPath, "Profile.xml")
+        End Get
+    End Property
+
+    Public Sub ReadConfig()
+        Dim pro As New Xml(ProfilePath)
+        UserId = pro.GetValue("DalbeLixSettings", "USERID")
+        Password = pro.GetValue("DalbeLixSettings", "PASSWORD")
+        SenderId = pro.GetValue("DalbeLixSettings", "SENDERID")
+        NOOFTHREAD = Val(pro.GetValue("DalbeLixSettings", "NOOFTHREAD"))
+    End Sub
+
+    ''' <summary>
+    ''' Encrypts the text in place; a second call gives the text back.
+    ''' </summary>
+    Public Sub SimpleCrypt(ByRef Text As String)
+        Dim strTemp As String = ""
+        For i As Integer = 1 To Len(Text)
+            strTemp &= ChrW(AscW(Mid(Text, i, 1)) Xor 170)
+        Next
+        Text = strTemp
+    End Sub
+
+    Public Sub saveUpdateKey(ByVal strKey As String)
+        Dim pro As New Xml(ProfilePath)
+        pro.SetValue("DalbeLixSettings", "LICENCEKEY", strKey)
+    End Sub
+
+    Public Function GetUpdateKey() As String
+        Dim pro As New Xml(ProfilePath)
+        Return pro.GetValue("DalbeLixSettings", "LICENCEKEY")
+    End Function
+
+    ' Places a child screen at the top-left of frmMain's client area.
+    Public Sub FrmSettings(ByVal frm As Form)
+        frm.Location = New Point(0, 0)
+    End Sub
+
+    ' Disposes every open screen of frmMain but the one named (without "frm"); a form that is
+    ' created but not shown yet is left alone.
+    Public Sub disposeall(ByVal strName As String)
+        For Each frm As Form In frmMain.MdiChildren
+            If frm.Visible AndAlso frm.Name <> "frm" & strName Then
+                frm.Dispose()
+            End If
+        Next
+    End Sub
+
+    Public Sub WriteErrorLog(ByVal dtTime As Date, ByVal strMessage As String)
+        Try
+            IO.File.AppendAllText(IO.Path.Combine(Application.StartupPath, "ErrorLog.txt"), dtTime & " " & strMessage & vbCrLf)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+End Module

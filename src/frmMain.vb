@@ -1,0 +1,25 @@
+Public Class frmMain
+
+    ' Opens one screen at a time: every other screen is disposed first.
+    Private Sub ShowScreen(ByVal frm As Form)
+        Actfrm = frm.Name.Substring(3)
+        disposeall(Actfrm)
+        frm.MdiParent = Me
+        frm.Show()
+        frm.Activate()
+    End Sub
+
+    Private Sub mnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
+        ShowScreen(frmHelp)
+    End Sub
+
+    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' The splash is the application's main form, hidden behind this one.
+        SplMatrix.Close()
+    End Sub
+
+End Class

@@ -1,0 +1,37 @@
+' Answers the message boxes that the program's handlers show.
+Module UI
+
+    ''' <summary>
+    ''' Runs the action; each message box it shows is answered with the reply. Gives their texts.
+    ''' </summary>
+    Function Answer(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
+        Dim texts As New List(Of String)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If frm.GetType().Name = "MessageBoxForm" AndAlso frm.Visible Then
+                        texts.Add(frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
+                        frm.DialogResult = reply
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+        Return texts
+    End Function
+
+    ''' <summary>Lets the forms' timers and events run for a while.</summary>
+    Sub Pump(ByVal milliseconds As Integer)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+
+End Module

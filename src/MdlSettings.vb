@@ -11,6 +11,20 @@ Module MdlSettings
     Public SenderId As String
     Public NOOFTHREAD As Integer
 
+    ' The program's database, a data file beside the program.
+    Public cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.Combine(Application.StartupPath, "BulkSMS.mdb"))
+
+    ' Runs one statement on cn; its errors reach the caller.
+    Public Sub SaveQuery(ByVal strQuery As String)
+        Dim cmd As New OleDb.OleDbCommand(strQuery, cn)
+        If cn.State = ConnectionState.Closed Then cn.Open()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+        End Try
+    End Sub
+
     Private ReadOnly Property ProfilePath() As String
         Get
             Return IO.Path.Combine(Application.StartupPath, "Profile.xml")

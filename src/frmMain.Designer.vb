@@ -23,6 +23,8 @@ Partial Class frmMain
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
+        Me.mnuHome = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuConfiguration = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuExit = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip1.SuspendLayout()
@@ -30,11 +32,21 @@ Partial Class frmMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHelp, Me.mnuExit})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHome, Me.mnuConfiguration, Me.mnuHelp, Me.mnuExit})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(625, 24)
         Me.MenuStrip1.TabIndex = 0
+        '
+        'mnuHome
+        '
+        Me.mnuHome.Name = "mnuHome"
+        Me.mnuHome.Text = "H&ome"
+        '
+        'mnuConfiguration
+        '
+        Me.mnuConfiguration.Name = "mnuConfiguration"
+        Me.mnuConfiguration.Text = "&Configuration"
         '
         'mnuHelp
         '
@@ -65,6 +77,8 @@ Partial Class frmMain
 
     End Sub
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuHome As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuConfiguration As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -9,6 +9,18 @@ Public Class frmMain
         frm.Activate()
     End Sub
 
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ShowScreen(frmHome)
+    End Sub
+
+    Private Sub mnuHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHome.Click
+        ShowScreen(frmHome)
+    End Sub
+
+    Private Sub mnuConfiguration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConfiguration.Click
+        ShowScreen(frmConfiguration)
+    End Sub
+
     Private Sub mnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
         ShowScreen(frmHelp)
     End Sub

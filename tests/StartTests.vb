@@ -1,4 +1,5 @@
 Public Class StartTests
+    Inherits ProgramTest
 
     <Fact>
     Sub StartWithoutKeyShowsOnlyTheLicenceWindow()
@@ -9,8 +10,6 @@ Public Class StartTests
         Assert.True(licence.Visible)
         Assert.False(splash.Visible)
         Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is frmMain)
-        licence.Dispose()
-        splash.Dispose()
     End Sub
 
     <Fact>
@@ -22,19 +21,26 @@ Public Class StartTests
         licence.txtLicenceCode.Text = "123"
         Assert.Equal({"Please Enter Valid Licence Key"}, Answer(Sub() licence.btnUpdate.PerformClick()))
         Assert.True(licence.Visible)
-        licence.Dispose()
     End Sub
 
     <Fact>
     Sub HelpOpensAsChildOfMain()
-        Dim main = MyProject.Forms.frmMain
-        main.Show()
+        Dim main = OpenMain()
         main.mnuHelp.PerformClick()
         Dim help = MyProject.Forms.frmHelp
         Assert.Same(main, help.MdiParent)
         Assert.True(help.Visible)
         Assert.Equal("Help", MdlSettings.Actfrm)
-        main.Dispose()
+    End Sub
+
+    <Fact>
+    Sub SecondMenuChoiceDisposesTheFirstScreen()
+        Dim main = OpenMain()
+        Dim home = MyProject.Forms.frmHome
+        Assert.True(home.Visible)
+        main.mnuHelp.PerformClick()
+        Assert.True(home.IsDisposed)
+        Assert.Equal({"frmHelp"}, main.MdiChildren.Select(Function(f) f.Name))
     End Sub
 
 End Class

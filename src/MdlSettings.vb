@@ -5,6 +5,19 @@ Module MdlSettings
     ' The screen now open in frmMain, by its name without "frm" (see disposeall).
     Public Actfrm As String
 
+    ' Hand-over between the screens: the numbers for frmSendSMS, the message for frmTemplate and
+    ' the screen that opened frmTemplate or frmSearch.
+    Public strMobNo As String
+    Public strSaveasTemp As String
+    Public strPreForm As String
+
+    ' The ID of the contact or group being edited (0 for none) and "ADD" or "EDIT".
+    Public EditNewContact As Integer
+    Public AddMode As String
+
+    ' True when the Address Book comes back from frmGroup and shows the groups.
+    Public AddressBook As Boolean
+
     ' The gateway account and the bunch size, read from Profile.xml by ReadConfig.
     Public UserId As String
     Public Password As String
@@ -24,6 +37,28 @@ Module MdlSettings
             cn.Close()
         End Try
     End Sub
+
+    ' The Excel workbook or CSV file being imported.
+    Public cn1 As OleDb.OleDbConnection
+
+    ''' <summary>
+    ''' Opens cn1 on the workbook (strType "Excel") or on the CSV file's folder ("CSV").
+    ''' </summary>
+    Public Function DBConnect(ByVal strPath As String, ByVal strType As String) As Boolean
+        Try
+            If strType = "Excel" Then
+                cn1 = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strPath & ";Extended Properties=""Excel 8.0;HDR=Yes""")
+            Else
+                cn1 = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.GetDirectoryName(strPath) & ";Extended Properties=""text;HDR=Yes;FMT=Delimited""")
+            End If
+            cn1.Open()
+            Return True
+        Catch ex As Exception
+            WriteErrorLog(Now, ex.Message)
+            MessageBox.Show(ex.Message, "Bulk SMS Sender", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End Try
+    End Function
 
     Private ReadOnly Property ProfilePath() As String
         Get

@@ -24,6 +24,11 @@ Partial Class frmMain
     Private Sub InitializeComponent()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
         Me.mnuHome = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuSendSMS = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuOutbox = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuSentbox = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuAddressBook = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuTemplate = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuConfiguration = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuHelp = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuExit = New System.Windows.Forms.ToolStripMenuItem
@@ -32,7 +37,8 @@ Partial Class frmMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHome, Me.mnuConfiguration, Me.mnuHelp, Me.mnuExit})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHome, Me.mnuSendSMS, Me.mnuOutbox, Me.mnuSentbox, Me.mnuAddressBook, Me.mnuTemplate, Me.mnuConfiguration, Me.mnuHelp, Me.mnuExit})
+        Me.MenuStrip1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(625, 24)
@@ -42,6 +48,31 @@ Partial Class frmMain
         '
         Me.mnuHome.Name = "mnuHome"
         Me.mnuHome.Text = "H&ome"
+        '
+        'mnuSendSMS
+        '
+        Me.mnuSendSMS.Name = "mnuSendSMS"
+        Me.mnuSendSMS.Text = "&Send SMS"
+        '
+        'mnuOutbox
+        '
+        Me.mnuOutbox.Name = "mnuOutbox"
+        Me.mnuOutbox.Text = "&Outbox"
+        '
+        'mnuSentbox
+        '
+        Me.mnuSentbox.Name = "mnuSentbox"
+        Me.mnuSentbox.Text = "Sent&box"
+        '
+        'mnuAddressBook
+        '
+        Me.mnuAddressBook.Name = "mnuAddressBook"
+        Me.mnuAddressBook.Text = "&Address Book"
+        '
+        'mnuTemplate
+        '
+        Me.mnuTemplate.Name = "mnuTemplate"
+        Me.mnuTemplate.Text = "&Template"
         '
         'mnuConfiguration
         '
@@ -78,6 +109,11 @@ Partial Class frmMain
     End Sub
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents mnuHome As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSendSMS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuOutbox As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSentbox As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAddressBook As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTemplate As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuConfiguration As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem

@@ -17,6 +17,26 @@ Public Class frmMain
         ShowScreen(frmHome)
     End Sub
 
+    Private Sub mnuSendSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSendSMS.Click
+        ShowScreen(frmSendSMS)
+    End Sub
+
+    Private Sub mnuOutbox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOutbox.Click
+        ShowScreen(frmOutbox)
+    End Sub
+
+    Private Sub mnuSentbox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSentbox.Click
+        ShowScreen(frmSentBox)
+    End Sub
+
+    Private Sub mnuAddressBook_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAddressBook.Click
+        ShowScreen(frmAddressBook)
+    End Sub
+
+    Private Sub mnuTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTemplate.Click
+        ShowScreen(frmTemplate)
+    End Sub
+
     Private Sub mnuConfiguration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConfiguration.Click
         ShowScreen(frmConfiguration)
     End Sub

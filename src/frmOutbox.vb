@@ -178,9 +178,9 @@ NextStep:
 
             path = System.Windows.Forms.Application.ExecutablePath
             ' Images are read from an "images" folder beside the executable.
-            path = path.Substring(0, path.LastIndexOf("\") + 1) & "images\"
+            path = path.Substring(0, path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
-            dtgOutbox.Columns("IsForwarded").Visible = False
+            dtgOutbox.Columns("Isforwarded").Visible = False
             For num = 0 To dtgOutbox.Rows.Count - 1
                 If dtgOutbox.Rows(num).Cells("Isforwarded").Value.ToString.ToLower = "true" Then
                     Dim imgImage As Image = Drawing.Image.FromFile(path & "fwd.ico")
@@ -203,11 +203,11 @@ NextStep:
 
         Try
             With dtgOutbox
-                .Columns("MessageId").Visible = False
+                .Columns("MessageID").Visible = False
                 .Columns("IsFlash").Visible = False
                 .Columns("IsSignature").Visible = False
                 .Columns("IsRequestDelivery").Visible = False
-                .Columns("IsForwarded").Visible = False
+                .Columns("Isforwarded").Visible = False
 
                 .Columns("Checked").Width = ChkWidth
                 .Columns("Checked").Resizable = DataGridViewTriState.False
@@ -418,7 +418,7 @@ NextStep:
             Dim path As String
 
             path = System.Windows.Forms.Application.ExecutablePath
-            path = path.Substring(0, path.LastIndexOf("\") + 1) & "images\"
+            path = path.Substring(0, path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
             Dim col As New DataGridViewImageColumn
             col.HeaderText = "Fwd"
@@ -567,7 +567,7 @@ NextStep:
         If wChange = True Then
 
             ChkWidth = dtg.Columns("Checked").Width
-            FwdWidth = dtg.Columns("FWD").Width
+            FwdWidth = dtg.Columns("Fwd").Width
             MessageWidth = dtg.Columns("Message").Width
             MobileWidth = dtg.Columns("MobileNo").Width
             DateWidth = dtg.Columns("Date").Width
@@ -591,7 +591,7 @@ NextStep:
         ' time the cell is formatted.
         If dtgOutbox.Columns(e.ColumnIndex).Name = "Fwd" Then
             path = System.Windows.Forms.Application.ExecutablePath
-            path = path.Substring(0, path.LastIndexOf("\") + 1) & "images\"
+            path = path.Substring(0, path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
             If dtgOutbox.Rows(e.RowIndex).Cells("Isforwarded").Value.ToString.ToLower = "true" Then
                 Dim imgImage As Image = Drawing.Image.FromFile(path & "fwd.ico")

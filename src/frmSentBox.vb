@@ -54,7 +54,7 @@ Public Class frmSentBox
             Dim appPath As String = Application.ExecutablePath
             ' Keeps the folder of the executable and adds images\. For example, C:\App\Sender.exe
             ' gives C:\App\images\.
-            appPath = appPath.Substring(0, appPath.LastIndexOf("\") + 1) & "images\"
+            appPath = appPath.Substring(0, appPath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
             Dim columnA2 As New DataGridViewImageColumn
 
             columnA2.HeaderText = "Fwd"
@@ -170,11 +170,11 @@ Atest:
 
         dtgOutbox.Columns("Checked").Visible = True
         dtgOutbox.Columns("Fwd").Visible = True
-        dtgOutbox.Columns("Isforwarded").Visible = False
+        dtgOutbox.Columns("IsForwarded").Visible = False
 
         Dim appPath As String = Application.ExecutablePath
 
-        appPath = appPath.Substring(0, appPath.LastIndexOf("\") + 1) & "images\"
+        appPath = appPath.Substring(0, appPath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
         Try
             dtgOutbox.Columns("IsForwarded").Visible = False
@@ -198,7 +198,7 @@ Atest:
 
                 ' These column names must match the aliases in the Timer1_Tick query. A name that
                 ' matches no column throws, and the catch below reports it.
-                .Columns("MessageId").Visible = False
+                .Columns("MessageID").Visible = False
                 .Columns("IsFlash").Visible = False
                 .Columns("IsSignature").Visible = False
                 .Columns("IsRequestDelivery").Visible = False
@@ -221,7 +221,7 @@ Atest:
                 .Columns("Date").ReadOnly = True
                 dtgOutbox.Columns("Checked").Visible = True
                 dtgOutbox.Columns("Fwd").Visible = True
-                dtgOutbox.Columns("Isforwarded").Visible = False
+                dtgOutbox.Columns("IsForwarded").Visible = False
 
             End With
         Catch ex As Exception
@@ -509,7 +509,7 @@ Atest:
         With Me.dtgOutbox
             If wChange = True Then
                 ChkWidth = CInt(.Columns("Checked").Width)
-                FwdWidth = CInt(.Columns("FWD").Width)
+                FwdWidth = CInt(.Columns("Fwd").Width)
                 MessageWidth = CInt(.Columns("Message").Width)
                 MobileWidth = CInt(.Columns("MobileNo").Width)
                 DateWidth = CInt(.Columns("Date").Width)
@@ -531,7 +531,7 @@ Atest:
         If dtgOutbox.Columns(e.ColumnIndex).Name = "Fwd" Then
             Dim appPath As String = Application.ExecutablePath
 
-            appPath = appPath.Substring(0, appPath.LastIndexOf("\") + 1) & "images\"
+            appPath = appPath.Substring(0, appPath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
             If dtgOutbox.Rows(e.RowIndex).Cells("Isforwarded").Value.ToString.ToLower = "true" Then
                 e.Value = System.Drawing.Image.FromFile(appPath & "fwd.ico")

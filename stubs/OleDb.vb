@@ -3,6 +3,8 @@
 ' data file named in an Access connection string is an SQLite database, made from Schema.sql
 ' beside the program when it doesn't exist yet. The Jet SQL that the screens send is turned into
 ' SQLite's; text inside quotes is never changed. Parameters are positional, their names ignored.
+' A connection whose Extended Properties name Excel or text reads a workbook's sheet (through
+' ExcelDataReader) or a CSV file instead, the first row giving the column names.
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
@@ -20,7 +22,7 @@ Namespace Global.System.Data.OleDb
 
         Public ReadOnly Property State() As ConnectionState
             Get
-                If m_Sqlite Is Nothing Then Return ConnectionState.Closed
+                If m_Sqlite Is Nothing AndAlso Not m_FileOpen Then Return ConnectionState.Closed
                 Return ConnectionState.Open
             End Get
         End Property
@@ -31,7 +33,27 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
+        ' "Excel" or "Text" for a connection on a workbook or a CSV file's folder, else Nothing.
+        Friend ReadOnly Property FileKind() As String
+            Get
+                Dim props As String = ""
+                If m_Properties.ContainsKey("Extended Properties") Then props = m_Properties("Extended Properties").ToString.ToLower
+                If props.StartsWith("excel") Then Return "Excel"
+                If props.StartsWith("text") Then Return "Text"
+                Return Nothing
+            End Get
+        End Property
+
+        Private m_FileOpen As Boolean
+
         Public Sub Open()
+            If FileKind IsNot Nothing Then
+                If Not IO.File.Exists(DataSource) AndAlso Not IO.Directory.Exists(DataSource) Then
+                    Throw New IO.FileNotFoundException("Could not find file '" & DataSource & "'.")
+                End If
+                m_FileOpen = True
+                Return
+            End If
             If m_Sqlite IsNot Nothing Then Return
             Dim isNew As Boolean = Not IO.File.Exists(DataSource)
             Dim sqlite As New SqliteConnection("Data Source=" & DataSource & ";Version=3")
@@ -53,7 +75,50 @@ Namespace Global.System.Data.OleDb
         Public Sub Close()
             If m_Sqlite IsNot Nothing Then m_Sqlite.Dispose()
             m_Sqlite = Nothing
+            m_FileOpen = False
         End Sub
+
+        ' The rows of the sheet (Excel, "$" at the end of its name) or of the CSV file (Text) named
+        ' in the brackets of the query; the first row names the columns, empty cells are DBNull.
+        Friend Function ReadFile(ByVal sql As String) As DataTable
+            Dim name As String = Regex.Match(sql, "\[([^\]]*)\]").Groups(1).Value
+            Dim rows As New List(Of Object())
+            If FileKind = "Excel" Then
+                Using stream As IO.Stream = IO.File.OpenRead(DataSource), reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateReader(stream)
+                    Do Until String.Equals(reader.Name, name.TrimEnd("$"c), StringComparison.OrdinalIgnoreCase)
+                        If Not reader.NextResult() Then Throw New InvalidOperationException("The engine could not find the object '" & name & "'.")
+                    Loop
+                    While reader.Read()
+                        Dim values(reader.FieldCount - 1) As Object
+                        For i As Integer = 0 To reader.FieldCount - 1
+                            values(i) = reader.GetValue(i)
+                        Next
+                        rows.Add(values)
+                    End While
+                End Using
+            Else
+                Using parser As New FileIO.TextFieldParser(IO.Path.Combine(DataSource, name))
+                    parser.SetDelimiters(",")
+                    While Not parser.EndOfData
+                        rows.Add(parser.ReadFields())
+                    End While
+                End Using
+            End If
+            Dim table As New DataTable
+            If rows.Count = 0 Then Return table
+            For i As Integer = 0 To rows(0).Length - 1
+                Dim header As String = Convert.ToString(rows(0)(i))
+                table.Columns.Add(If(header = "", "F" & (i + 1), header), GetType(Object))
+            Next
+            For Each values As Object() In rows.Skip(1)
+                Dim row As DataRow = table.NewRow()
+                For i As Integer = 0 To Math.Min(values.Length, table.Columns.Count) - 1
+                    If values(i) IsNot Nothing AndAlso Convert.ToString(values(i)) <> "" Then row(i) = values(i)
+                Next
+                table.Rows.Add(row)
+            Next
+            Return table
+        End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
             Close()
@@ -82,6 +147,12 @@ Namespace Global.System.Data.OleDb
             m_Sql = cmdText
             m_Connection = connection
         End Sub
+
+        Friend ReadOnly Property CommandText() As String
+            Get
+                Return m_Sql
+            End Get
+        End Property
 
         Friend ReadOnly Property Connection() As OleDbConnection
             Get
@@ -160,6 +231,13 @@ Namespace Global.System.Data.OleDb
         ' Opens the connection when it is closed and closes it again, as a data adapter does.
         Public Function Fill(ByVal dataSet As DataSet) As Integer
             Dim connection As OleDbConnection = SelectCommand.Connection
+            If connection.FileKind IsNot Nothing Then
+                Dim table As DataTable = connection.ReadFile(SelectCommand.CommandText)
+                table.TableName = "Table"
+                If TableMappings.Contains("Table") Then table.TableName = TableMappings("Table").DataSetTable
+                dataSet.Tables.Add(table)
+                Return table.Rows.Count
+            End If
             Dim wasClosed As Boolean = connection.State = ConnectionState.Closed
             If wasClosed Then connection.Open()
             Try

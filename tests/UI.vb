@@ -25,6 +25,30 @@ Module UI
         Return texts
     End Function
 
+    ''' <summary>
+    ''' Runs the action; when it opens the file dialog, the path is typed in and Open is clicked.
+    ''' </summary>
+    Sub ChooseFile(ByVal dialog As FileDialog, ByVal path As String, ByVal action As Action)
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim fileName As ComboBox = GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog)
+        Dim open As Button = GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                If fileName.FindForm() IsNot Nothing AndAlso fileName.FindForm().Visible Then
+                    timer.Stop()
+                    fileName.Text = path
+                    open.PerformClick()
+                End If
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>Lets the forms' timers and events run for a while.</summary>
     Sub Pump(ByVal milliseconds As Integer)
         Dim until As Date = Now.AddMilliseconds(milliseconds)

@@ -25,7 +25,8 @@ Module MdlSettings
     Public NOOFTHREAD As Integer
 
     ' The program's database, a data file beside the program.
-    Public cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.Combine(Application.StartupPath, "BulkSMS.mdb"))
+    Public ReadOnly strConnection As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & IO.Path.Combine(Application.StartupPath, "BulkSMS.mdb")
+    Public cn As New OleDb.OleDbConnection(strConnection)
 
     ' Runs one statement on cn; its errors reach the caller.
     Public Sub SaveQuery(ByVal strQuery As String)

@@ -22,6 +22,9 @@ Partial Class frmMain
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.tmrSend = New System.Windows.Forms.Timer(Me.components)
+        Me.bgwSend = New System.ComponentModel.BackgroundWorker
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
         Me.mnuHome = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuSendSMS = New System.Windows.Forms.ToolStripMenuItem
@@ -89,6 +92,11 @@ Partial Class frmMain
         Me.mnuExit.Name = "mnuExit"
         Me.mnuExit.Text = "E&xit"
         '
+        'tmrSend
+        '
+        Me.tmrSend.Enabled = True
+        Me.tmrSend.Interval = 10000
+        '
         'frmMain
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
@@ -107,6 +115,8 @@ Partial Class frmMain
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents tmrSend As System.Windows.Forms.Timer
+    Friend WithEvents bgwSend As System.ComponentModel.BackgroundWorker
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents mnuHome As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSendSMS As System.Windows.Forms.ToolStripMenuItem

@@ -9,7 +9,7 @@ Public MustInherit Class ProgramTest
     Private Shared Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
     End Function
 
-    Shared Sub New()
+    Protected Sub New()
         ' Application.StartupPath comes from the process's first argument, which is the test host.
         mono_runtime_set_main_args(1, {IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "BulkSMSSender.exe")})
     End Sub
@@ -36,7 +36,7 @@ Public MustInherit Class ProgramTest
         Return main
     End Function
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
             frm.Dispose()
         Next

@@ -49,6 +49,35 @@ Module UI
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Runs the action; when it opens an InputBox with the title, the text is typed in and OK is
+    ''' clicked.
+    ''' </summary>
+    Sub TypeInto(ByVal title As String, ByVal text As String, ByVal action As Action)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick,
+            Sub()
+                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If frm.Text = title AndAlso frm.Visible AndAlso frm.Controls.OfType(Of TextBox).Any() Then
+                        timer.Stop()
+                        frm.Controls.OfType(Of TextBox).First().Text = text
+                        frm.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>One tick of the timer, as if its interval had passed.</summary>
+    Sub Tick(ByVal timer As Timer)
+        GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Lets the forms' timers and events run for a while.</summary>
     Sub Pump(ByVal milliseconds As Integer)
         Dim until As Date = Now.AddMilliseconds(milliseconds)

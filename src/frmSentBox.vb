@@ -196,13 +196,13 @@ Atest:
         Try
             With dtgOutbox
 
-                ' These column names must match the aliases in the Timer1_Tick query. A name that
-                ' matches no column throws, and the catch below reports it.
+                ' These column names must match the Timer1_Tick query's columns as the table names them
+                ' (Isforwarded). A name that matches no column throws, and the catch below reports it.
                 .Columns("MessageID").Visible = False
                 .Columns("IsFlash").Visible = False
                 .Columns("IsSignature").Visible = False
                 .Columns("IsRequestDelivery").Visible = False
-                .Columns("IsForwarded").Visible = False
+                .Columns("Isforwarded").Visible = False
 
                 .Columns("MobileNo").HeaderText = "Mobile No"
 
@@ -221,7 +221,7 @@ Atest:
                 .Columns("Date").ReadOnly = True
                 dtgOutbox.Columns("Checked").Visible = True
                 dtgOutbox.Columns("Fwd").Visible = True
-                dtgOutbox.Columns("IsForwarded").Visible = False
+                dtgOutbox.Columns("Isforwarded").Visible = False
 
             End With
         Catch ex As Exception

@@ -1,0 +1,132 @@
+Public Class OutboxTests
+    Inherits ProgramTest
+
+    ' Puts a message in the Outbox; cols and vals add more columns, each starting with a comma.
+    Friend Shared Sub AddRow(ByVal mobile As String, ByVal message As String, ByVal time As String, Optional ByVal cols As String = "", Optional ByVal vals As String = "")
+        SaveQuery("INSERT INTO Outbox (MobileNo, Message, SendingTime" & cols & ") VALUES ('" & mobile & "', '" & message & "', #" & time & "#" & vals & ")")
+    End Sub
+
+    ' The grid's rows as the user reads them: the shown text columns joined with "|".
+    Friend Shared Function Shown(ByVal grid As DataGridView) As String()
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Where(Function(c) c.Visible AndAlso c.ColumnIndex > 1).Select(Function(c) c.FormattedValue))).ToArray()
+    End Function
+
+    Friend Shared Function Messages(ByVal grid As DataGridView) As IEnumerable(Of Object)
+        Return grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Message").Value)
+    End Function
+
+    ' The screen through frmMain's menu, after its first refresh; it must show no message box.
+    Private Shared Function OpenOutbox() As frmOutbox
+        Assert.Empty(Answer(Sub()
+                                OpenMain().mnuOutbox.PerformClick()
+                                Pump(300)
+                            End Sub))
+        Return MyProject.Forms.frmOutbox
+    End Function
+
+    <Fact>
+    Sub ListsQueuedMessagesNewestFirstUpToNoOfThread()
+        ClearTables()
+        NOOFTHREAD = 2
+        AddRow("9000000001", "first", "2024-01-05 15:30:00")
+        AddRow("9000000002", "second", "2024-01-06 09:05:07")
+        AddRow("9000000003", "oldest", "2024-01-04 10:00:00")
+        AddRow("9000000004", "deleted", "2024-01-07 10:00:00", ", IsDeleted", ", True")
+        AddRow("9000000005", "sent", "2024-01-08 10:00:00", ", Status", ", True")
+        AddRow("9000000006", "read", "2024-01-09 10:00:00", ", IsRead", ", True")
+        Dim f = OpenOutbox()
+        Assert.Equal({"9000000002|second|06/01/2024 09:05:07 AM|PENDING", "9000000001|first|05/01/2024 03:30:00 PM|PENDING"}, Shown(f.dtgOutbox))
+        Assert.Equal({"", "Fwd", "Mobile No", "Message", "Date", "Status"}, f.dtgOutbox.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+        Assert.False(f.lblNoData.Visible)
+    End Sub
+
+    <Fact>
+    Sub ViewShowsTheMessageDetail()
+        ClearTables()
+        NOOFTHREAD = 25
+        AddRow("9000000001", "Meeting at 5" & vbCrLf & "Be on time", "2024-01-05 15:30:00", ", IsFlash, IsRequestDelivery", ", True, True")
+        AddRow("9000000002", "other", "2024-01-06 09:05:07")
+        Dim f = OpenOutbox()
+        f.dtgOutbox.CurrentCell = f.dtgOutbox.Rows(1).Cells("Message")
+        Assert.Equal("Meeting at 5 Be on time", f.dtgOutbox.CurrentCell.FormattedValue)
+        f.btnView.PerformClick()
+        Assert.True(f.grpDetail.Visible)
+        Assert.False(f.dtgOutbox.Enabled)
+        Assert.Equal({"9000000001", "Meeting at 5" & vbCrLf & "Be on time", "05/01/2024 03:30:00 PM"}, {f.txtSMSFrom.Text, f.txtDetailMsg.Text, f.txtDateTime.Text})
+        Assert.Equal({True, False, True}, {f.chkFlashMsg.Checked, f.chkSignature.Checked, f.CheckBox1.Checked})
+        f.btngroupCancel.PerformClick()
+        Assert.False(f.grpDetail.Visible)
+        Assert.True(f.dtgOutbox.Enabled AndAlso f.btnDelete.Enabled AndAlso f.btnView.Enabled)
+    End Sub
+
+    <Fact>
+    Sub DeleteRemovesTheCurrentThenTheTickedThenAllMessages()
+        ClearTables()
+        NOOFTHREAD = 25
+        For i = 1 To 5
+            AddRow("900000000" & i, "m" & i, "2024-01-0" & i & " 10:00:00")
+        Next
+        Dim f = OpenOutbox()
+        f.dtgOutbox.CurrentCell = f.dtgOutbox.Rows(2).Cells("Message")
+        Assert.Equal({"Do you want to Delete Current Messages?"}, Answer(Sub() f.btnDelete.PerformClick(), DialogResult.Yes))
+        Assert.Equal({"m5", "m4", "m2", "m1"}, Messages(f.dtgOutbox))
+        f.dtgOutbox.Rows(0).Cells("Checked").Value = True
+        f.dtgOutbox.Rows(2).Cells("Checked").Value = True
+        Assert.Equal({"Do you want to Delete All Selected Messages?"}, Answer(Sub() f.btnDelete.PerformClick(), DialogResult.Yes))
+        Assert.Equal({"m4", "m1"}, Messages(f.dtgOutbox))
+        Assert.Equal({"m2", "m3", "m5"}, Query("SELECT Message FROM Outbox WHERE IsDeleted ORDER BY Message").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+        f.chkAll.Checked = True
+        Assert.Equal({"Do you want to Delete All Messages?"}, Answer(Sub() f.btnDelete.PerformClick(), DialogResult.Yes))
+        Assert.Equal(0, f.dtgOutbox.Rows.Count)
+        Assert.Equal(0L, Query("SELECT count(*) FROM Outbox WHERE NOT IsDeleted").Rows(0)(0))
+        Assert.True(f.lblNoData.Visible)
+        Assert.False(f.chkAll.Visible OrElse f.btnDelete.Enabled OrElse f.btnView.Enabled)
+    End Sub
+
+    <Fact>
+    Sub ForwardOpensSendSmsAndSendingMarksTheMessageForwarded()
+        ClearTables()
+        NOOFTHREAD = 25
+        AddRow("9000000001", "hello there", "2024-01-05 15:30:00")
+        Dim id As Integer = Query("SELECT MessageID FROM Outbox").Rows(0)(0)
+        Dim f = OpenOutbox()
+        f.btnView.PerformClick()
+        f.btnForward.PerformClick()
+        Dim sms = MyProject.Forms.frmMain.MdiChildren.OfType(Of frmSendSMS).Single()
+        Assert.True(sms.Visible)
+        Assert.Equal({"hello there", "2", id.ToString, "SendSMS"}, {sms.txtMessage.Text, sms.Isforwarded.ToString, sms.MessageId.ToString, Actfrm})
+        Assert.True(f.Visible AndAlso f.dtgOutbox.Enabled)
+        Assert.False(f.grpDetail.Visible)
+        sms.txtMobNos.Text = "9123456780"
+        Assert.Empty(Answer(Sub() sms.btnSend.PerformClick()))
+        Assert.Equal({"9000000001 True", "9123456780 False"}, Query("SELECT MobileNo, Isforwarded FROM Outbox ORDER BY MessageID").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1)))
+        MyProject.Forms.frmMain.mnuHome.PerformClick()
+        f = OpenOutbox()
+        ' fwd.ico is 16x16, spacer.gif 1x1; the new message is listed first.
+        Assert.Equal({1, 16}, f.dtgOutbox.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.Cells("Fwd").FormattedValue, Drawing.Image).Width))
+    End Sub
+
+    <Fact>
+    Sub NoDeletesNothingAndTicksHoldTheRefresh()
+        ClearTables()
+        NOOFTHREAD = 25
+        AddRow("9000000001", "a", "2024-01-01 10:00:00")
+        AddRow("9000000002", "b", "2024-01-02 10:00:00")
+        Dim f = OpenOutbox()
+        Assert.Equal({"Do you want to Delete Current Messages?"}, Answer(Sub() f.btnDelete.PerformClick(), DialogResult.No))
+        f.dtgOutbox.Rows(0).Cells("Checked").Value = True
+        Assert.Equal({"Do you want to Delete All Selected Messages?"}, Answer(Sub() f.btnDelete.PerformClick(), DialogResult.No))
+        f.chkAll.Checked = True
+        Assert.Equal({"Do you want to Delete All Messages?"}, Answer(Sub() f.btnDelete.PerformClick(), DialogResult.No))
+        Assert.Equal(0L, Query("SELECT count(*) FROM Outbox WHERE IsDeleted").Rows(0)(0))
+        AddRow("9000000003", "c", "2024-01-03 10:00:00")
+        f.Timer1.Interval = 50
+        Pump(300)
+        Assert.Equal({"b", "a"}, Messages(f.dtgOutbox))
+        Assert.Equal({True, True}, f.dtgOutbox.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Checked").Value))
+        f.chkAll.Checked = False
+        Pump(300)
+        Assert.Equal({"c", "b", "a"}, Messages(f.dtgOutbox))
+    End Sub
+
+End Class

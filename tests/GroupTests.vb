@@ -73,11 +73,11 @@ Public Class GroupTests
         ClearTables()
         Dim ann = AddContact("Ann", "111")
         AddContact("Bob", "222")
-        AddGroup("Alpha", ann)
         AddGroup("Team", ann)
+        AddGroup("Zeta", ann)
         Dim book = OpenAddressBook()
         book.rbtnGroup.PerformClick()
-        DoubleClick(book.dtgInbox, 1, 2)
+        DoubleClick(book.dtgInbox, 0, 2)
         Dim screen = MyProject.Forms.frmGroup
         Assert.True(screen.Visible)
         Assert.False(book.Visible)
@@ -88,7 +88,7 @@ Public Class GroupTests
         Assert.True(screen.IsDisposed)
         Assert.True(book.Visible)
         Assert.True(book.rbtnGroup.Checked)
-        Assert.Equal({"1", "2"}, Column(book.dtgInbox, "AddressCount"))
+        Assert.Equal({"2", "1"}, Column(book.dtgInbox, "AddressCount"))
         Assert.Equal({"Team"}, book.dtgInbox.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("GroupName").Value))
         Assert.Equal({"Ann", "Bob"}, Members("Team"))
     End Sub

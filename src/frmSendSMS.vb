@@ -62,9 +62,10 @@ Public Class frmSendSMS
         End Try
     End Sub
 
-    Private Sub frmSendSMS_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSendSMS_FormClosing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing, Me.Disposed
         ' strMobNo is shared, and clearing it keeps stale numbers out of the next activation of
         ' this form.
+        ' The screens are disposed rather than closed, so Disposed runs it as well.
         strMobNo = ""
     End Sub
 

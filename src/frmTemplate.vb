@@ -15,9 +15,10 @@ Public Class frmTemplate
     ''' </summary>
     Dim lngCatID, lngTempID As Long
     Dim IsDeletionCancelled As Boolean
-    Private Sub frmTemplate_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmTemplate_FormClosing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing, Me.Disposed
         ' Clearing the shared strings keeps the next opening of this form from being treated as a
         ' hand-off from the send screen.
+        ' The screens are disposed rather than closed, so Disposed runs it as well.
         strPreForm = Nothing
         strSaveasTemp = Nothing
     End Sub

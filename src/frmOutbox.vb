@@ -180,7 +180,7 @@ NextStep:
             ' Images are read from an "images" folder beside the executable.
             path = path.Substring(0, path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
-            dtgOutbox.Columns("Isforwarded").Visible = False
+            dtgOutbox.Columns("IsForwarded").Visible = False
             For num = 0 To dtgOutbox.Rows.Count - 1
                 If dtgOutbox.Rows(num).Cells("Isforwarded").Value.ToString.ToLower = "true" Then
                     Dim imgImage As Image = Drawing.Image.FromFile(path & "fwd.ico")

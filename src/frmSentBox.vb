@@ -170,7 +170,7 @@ Atest:
 
         dtgOutbox.Columns("Checked").Visible = True
         dtgOutbox.Columns("Fwd").Visible = True
-        dtgOutbox.Columns("IsForwarded").Visible = False
+        dtgOutbox.Columns("Isforwarded").Visible = False
 
         Dim appPath As String = Application.ExecutablePath
 

@@ -346,14 +346,16 @@ Public Class frmGroup
         End Try
     End Sub
     ''' <summary>
-    ''' Walks backwards so that RemoveAt does not shift rows that have not been visited yet. r is
-    ''' decremented here once per row, and Addload keeps RowsRemoved from doing it a second time.
+    ''' Walks backwards so that RemoveAt does not shift rows that have not been visited yet, and
+    ''' removes the rows selected when "<" was pressed: a removal selects the row that becomes current.
+    ''' r is decremented here once per row, and Addload keeps RowsRemoved from doing it a second time.
     ''' </summary>
     Private Sub btnRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemove.Click
         Try
             Dim I As Integer
+            Dim selectedRows = dtgSelectedAdd.SelectedRows.Cast(Of DataGridViewRow).ToList()
             For I = dtgSelectedAdd.Rows.Count - 1 To 0 Step -1
-                If dtgSelectedAdd.Rows(I).Selected Then
+                If selectedRows.Contains(dtgSelectedAdd.Rows(I)) Then
                     Addload = True
                     dtgSelectedAdd.Rows.RemoveAt(I)
                     r = r - 1

@@ -49,8 +49,10 @@ Public Class frmMain
         Me.Close()
     End Sub
 
-    ' Every 10 seconds one bunch of the Outbox is sent, unless a bunch is still going.
+    ' Every 10 seconds one bunch of the Outbox is sent, unless a bunch is still going or the
+    ' account that Configuration requires is not saved yet.
     Private Sub tmrSend_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSend.Tick
+        If UserId = "" Or Password = "" Or SenderId = "" Then Exit Sub
         If Not bgwSend.IsBusy Then bgwSend.RunWorkerAsync()
     End Sub
 

@@ -102,6 +102,26 @@ Public Class DeliveryTests
     End Sub
 
     <Fact>
+    Sub NothingIsSentUntilConfigurationHoldsTheAccount()
+        ClearTables()
+        MdlSettings.UserId = ""
+        Queue("9876500001", "One", 2)
+        Queue("9876500002", "Two", 1)
+        Dim main = OpenMain()
+        Send(main)
+        Assert.Equal({"9876500001 000", "9876500002 000"}, Outbox())
+        main.mnuConfiguration.PerformClick()
+        Dim conf = MyProject.Forms.frmConfiguration
+        conf.txtUserId.Text = "demo"
+        conf.txtPassword.Text = "secret"
+        conf.txtSenderId.Text = "SNDR"
+        conf.txtSMS.Text = "10"
+        Answer(Sub() conf.btnSave.PerformClick())
+        Send(main)
+        Assert.Equal({"9876500001 111", "9876500002 111"}, Outbox())
+    End Sub
+
+    <Fact>
     Sub TestUrlReportsSuccessAndTheGatewaysRefusal()
         OpenMain().mnuConfiguration.PerformClick()
         Dim conf = MyProject.Forms.frmConfiguration

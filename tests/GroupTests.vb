@@ -68,6 +68,35 @@ Public Class GroupTests
         Assert.Equal({"Other", "Crew"}, Column(screen.dtgOpen, "GroupName"))
     End Sub
 
+    ''' <summary>A click on a member: the row becomes current and the only one selected.</summary>
+    Private Shared Sub ClickMember(ByVal screen As frmGroup, ByVal row As Integer)
+        screen.dtgSelectedAdd.ClearSelection()
+        screen.dtgSelectedAdd.CurrentCell = screen.dtgSelectedAdd.Rows(row).Cells("dtgName")
+        screen.dtgSelectedAdd.Rows(row).Selected = True
+    End Sub
+
+    <Fact>
+    Sub RemoveTakesOnlyTheClickedMember()
+        ClearTables()
+        For Each name In {"Frank", "Grace", "Hank", "Ivy"}
+            AddContact(name, "1")
+        Next
+        Dim screen = OpenGroups()
+        screen.btnNew.PerformClick()
+        screen.btnAddAll.PerformClick()
+        ClickMember(screen, 3)
+        screen.btnRemove.PerformClick()
+        Assert.Equal({"Frank", "Grace", "Hank"}, Column(screen.dtgSelectedAdd, "dtgName"))
+        ClickMember(screen, 1)
+        screen.btnRemove.PerformClick()
+        Pick(screen, "Ivy")
+        screen.btnAdd.PerformClick()
+        Assert.Equal({"Frank", "Hank", "Ivy"}, Column(screen.dtgSelectedAdd, "dtgName"))
+        screen.txtGroupName.Text = "Team"
+        Answer(Sub() screen.btnSave.PerformClick())
+        Assert.Equal({"Frank", "Hank", "Ivy"}, Members("Team"))
+    End Sub
+
     <Fact>
     Sub DoubleClickOnAGroupInTheAddressBookEditsItAndComesBack()
         ClearTables()

@@ -27,9 +27,10 @@ Public Class frmAddressBook
             rbtnIndividual.Checked = True
             FillGrid("All")
         End If
-        btnAdd.Enabled = True
-        btnImport.Enabled = True
-        btnSearch.Enabled = True
+        ' Add, Import and Search are for contacts only, as rbtnGroup_Click leaves them.
+        btnAdd.Enabled = rbtnIndividual.Checked
+        btnImport.Enabled = rbtnIndividual.Checked
+        btnSearch.Enabled = rbtnIndividual.Checked
         chkAll.Checked = False
     End Sub
     Private Sub frmAddressBook_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -361,8 +362,10 @@ Public Class frmAddressBook
                                 Next
                             Else
                                 ' One ticked group with no active members stops the whole send,
-                                ' even when other ticked groups had numbers.
+                                ' even when other ticked groups had numbers; none of them stay in
+                                ' strMobNo.
                                 MessageBox.Show(dtgInbox.Rows(i).Cells(2).Value & " Group does not have Mobile Numbers", "Address Book", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                strMobNo = ""
                                 Exit Sub
                             End If
                         End If

@@ -161,10 +161,10 @@ Public Class frmConfiguration
                     Dim url As String
                     url = "http://www.smsgateway.example/gateway/sendsms.php?userid=#USERID#&password=#PASSWORD#&sender=#SENDER#&mobileno=#MOBILENO#&msg=#MSG#"
 
-                    url = Replace(url, "#USERID#", (txtUserId.Text.Trim.ToString()))
-                    url = Replace(url, "#PASSWORD#", (txtPassword.Text.Trim.ToString()))
-                    url = Replace(url, "#SENDER#", (txtSenderId.Text.Trim.ToString()))
-                    url = Replace(url, "#MOBILENO#", (UserIn.Trim.ToString()))
+                    url = Replace(url, "#USERID#", Uri.EscapeDataString(txtUserId.Text.Trim.ToString()))
+                    url = Replace(url, "#PASSWORD#", Uri.EscapeDataString(txtPassword.Text.Trim.ToString()))
+                    url = Replace(url, "#SENDER#", Uri.EscapeDataString(txtSenderId.Text.Trim.ToString()))
+                    url = Replace(url, "#MOBILENO#", Uri.EscapeDataString(UserIn.Trim.ToString()))
                     url = Replace(url, "#MSG#", "Test Message from Bulk SMS Sender")
                     Dim myWebRequest As Net.WebRequest = Net.WebRequest.Create(url)
                     Dim myWebResponse As Net.HttpWebResponse = myWebRequest.GetResponse()

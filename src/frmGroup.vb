@@ -95,7 +95,9 @@ Public Class frmGroup
                 Label5.Text = "Edit Group"
                 dtgAddBook.ClearSelection()
                 GroupID = lngGroupID
-                ' Removes the first row each pass until the list is empty.
+                ' Removes the first row each pass until the list is empty. Me.r follows each removal
+                ' here, so Addload keeps RowsRemoved from taking it down a second time.
+                Addload = True
                 While (dtgSelectedAdd.Rows.Count > 0)
                     If dtgSelectedAdd.Rows.Count > 0 Then
                         For r = 0 To dtgSelectedAdd.Rows.Count - 1
@@ -105,6 +107,7 @@ Public Class frmGroup
                         Next
                     End If
                 End While
+                Addload = False
                 txtGroupName.Text = GetGroupName(lngGroupID)
                 Dim rsGrp As New DataSet
                 Dim AC As New OleDbDataAdapter("SELECT GroupID,AddressID FROM GroupDetail where GroupID = " & lngGroupID & " and Isdeleted =0", cn)

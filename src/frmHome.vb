@@ -20,8 +20,12 @@ Public Class frmHome
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Try
+            ' The timer waits while a count's error box is open, so a failing query shows one box
+            ' at a time.
+            Timer1.Stop()
             Call GetOutboxCount()
             Call GetSentboxCount()
+            Timer1.Start()
 
         Catch ex As Exception
             WriteErrorLog(Now, ex.Message)

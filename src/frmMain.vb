@@ -70,9 +70,9 @@ Public Class frmMain
             For Each row As DataRow In ds.Tables(0).Rows.Cast(Of DataRow).Take(NOOFTHREAD)
                 Dim url As String
                 url = "http://www.smsgateway.example/gateway/sendsms.php?userid=#USERID#&password=#PASSWORD#&sender=#SENDER#&mobileno=#MOBILENO#&msg=#MSG#"
-                url = Replace(url, "#USERID#", UserId)
-                url = Replace(url, "#PASSWORD#", Password)
-                url = Replace(url, "#SENDER#", SenderId)
+                url = Replace(url, "#USERID#", Uri.EscapeDataString(UserId))
+                url = Replace(url, "#PASSWORD#", Uri.EscapeDataString(Password))
+                url = Replace(url, "#SENDER#", Uri.EscapeDataString(SenderId))
                 url = Replace(url, "#MOBILENO#", Uri.EscapeDataString(row("MobileNo").ToString))
                 url = Replace(url, "#MSG#", Uri.EscapeDataString(row("Message").ToString))
                 Dim myStr As String

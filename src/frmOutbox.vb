@@ -37,6 +37,9 @@ Public Class frmOutbox
     Dim AddLoad As Boolean 'Check frmoutbox formload 
     Dim sentCount As Integer = 0 'Store sent count 
     Dim fDel As Boolean = False
+    ' The Fwd column's two images, read from disk for the first cell that shows each and shared
+    ' by every row and repaint after that.
+    Dim imgFwd, imgSpacer As Image
 
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
@@ -94,7 +97,8 @@ Public Class frmOutbox
                 End If
 
                 SetOutboxGrid()
-                BtnEnable(True)
+                ' View and Delete stay disabled while the detail panel is open.
+                BtnEnable(Not grpDetail.Visible)
                 If chkAll.Checked = True Then
                     ' The rows just loaded arrive unchecked, so "check all" is applied to them
                     ' again.
@@ -117,7 +121,10 @@ Public Class frmOutbox
 
         Catch ex As Exception
             WriteErrorLog(Now, ex.Message)
+            ' The timer waits while the box is open, so a failing refresh shows one box at a time.
+            Timer1.Stop()
             MessageBox.Show(ex.Message, "Outbox", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Timer1.Start()
         End Try
 
     End Sub
@@ -594,12 +601,12 @@ NextStep:
             path = path.Substring(0, path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
             If dtgOutbox.Rows(e.RowIndex).Cells("Isforwarded").Value.ToString.ToLower = "true" Then
-                Dim imgImage As Image = Drawing.Image.FromFile(path & "fwd.ico")
-                e.Value = imgImage
+                If imgFwd Is Nothing Then imgFwd = Drawing.Image.FromFile(path & "fwd.ico")
+                e.Value = imgFwd
 
             Else
-                Dim imgImage As Image = Drawing.Image.FromFile(path & "spacer.gif")
-                e.Value = imgImage
+                If imgSpacer Is Nothing Then imgSpacer = Drawing.Image.FromFile(path & "spacer.gif")
+                e.Value = imgSpacer
 
             End If
         End If

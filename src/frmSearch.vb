@@ -7,8 +7,10 @@ Public Class frmSearch
         'Auto Command Execute for New Contact (Newly Added Contact will be Reflect for CurrentListEdit Status)
         If strPreForm = "NewContact" Then
             ' Reruns the search so the grid reflects the current data. With a blank search box
-            ' this shows the blank-criteria warning.
+            ' this shows the blank-criteria warning. The marker is then cleared, so later
+            ' activations leave the results and their ticks alone.
             btnSearch_Click(sender, e)
+            strPreForm = Nothing
         End If
     End Sub
 
@@ -198,8 +200,8 @@ Public Class frmSearch
         Try
 
             ' Double-clicks on the tick column are ignored so toggling a tick does not open the
-            ' editor.
-            If dtgSearch.CurrentCell.ColumnIndex <> 1 Then
+            ' editor, and so are those on a grid with no current cell (no search or no results).
+            If dtgSearch.CurrentCell IsNot Nothing AndAlso dtgSearch.CurrentCell.ColumnIndex <> 1 Then
                 Dim theRow As DataGridView.HitTestInfo
                 ' DoubleClick carries no position, so the point from the last MouseUp is used.
                 theRow = dtgSearch.HitTest(dtgX, dtgY)

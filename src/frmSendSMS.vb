@@ -49,8 +49,8 @@ Public Class frmSendSMS
             End If
             addLoad = False
             ' Activated fires each time the form regains focus, so the numbers box is reset every
-            ' time. btnSave_Click puts the numbers into strMobNo first, so they come back after
-            ' the template form.
+            ' time. btnSave_Click and btnTemplate_Click put the numbers into strMobNo first, so
+            ' they come back after the template form.
             txtMobNos.Text = ""
             If strMobNo <> "" Then
                 txtMobNos.Text = strMobNo
@@ -423,8 +423,9 @@ Public Class frmSendSMS
                                 Next
                             Else
                                 ' One empty selected group aborts the whole selection, and nothing
-                                ' is copied to the numbers box.
+                                ' is copied to the numbers box or left in strMobNo.
                                 MessageBox.Show(dtgAddBook.Rows(r).Cells(2).Value & " Group does not have Mobile Numbers", "Send SMS", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                strMobNo = ""
                                 Exit Sub
                             End If
                         End If
@@ -620,6 +621,8 @@ Public Class frmSendSMS
                     txtMobNos.Focus()
                     Exit Sub
                 End If
+                ' The message as typed, put back when the user declines the second segment below.
+                Dim strTypedMsg As String = txtMessage.Text
                 If chkSignature.Checked = True Then
                     ' The signature is added to the text box itself before splitting. It therefore
                     ' counts toward the 70 and 160 character limits and may end up in the second
@@ -644,9 +647,10 @@ Public Class frmSendSMS
                 End If
                 StrMsg = Replace(txtMessage.Text, vbNewLine, Chr(10))
                 ' Only 160 characters fit in one SMS. The user must agree to a second segment, or
-                ' sending stops with nothing queued.
+                ' sending stops with nothing queued and the message as it was typed.
                 If Len(StrMsg) > 160 Then
                     If MessageBox.Show("Do you want to Send SMS in 2 Segment?", "Send SMS", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
+                        txtMessage.Text = strTypedMsg
                         Me.txtMessage.Focus()
                         Exit Sub
                     End If
@@ -676,17 +680,18 @@ Public Class frmSendSMS
                                 intNxtLetter = Len(StrMsg)
                                 ' Each part goes in as its own Outbox row with the same number,
                                 ' timestamp and flags. Single quotes are doubled for the SQL
-                                ' literal, the time goes between # as an Access date literal, and
-                                ' the checkbox values are written as True or False.
+                                ' literal, the time goes between # as an Access date literal in
+                                ' year-month-day order, which reads the same whatever the machine's
+                                ' date format, and the checkbox values are written as True or False.
                                 SaveQuery("INSERT INTO [Outbox] (MobileNo,Message,SendingTime,IsFlash,IsSignature,IsRequestDelivery,IsReSet,IsRead) " & _
                                       "values ('" & strMobArr(i).Replace("'", "''") & "','" & Trim(strAddSign.Replace("'", "''")) & "',#" & _
-                                              Now & "#," & chkFlashMsg.Checked & "," & chkSignature.Checked & "," & chkRequestDel.Checked & ",0,0)")
+                                              Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#," & chkFlashMsg.Checked & "," & chkSignature.Checked & "," & chkRequestDel.Checked & ",0,0)")
                             Next
                         Else
                             strAddSign = Replace(StrMsg, Chr(10), vbNewLine)
                             SaveQuery("INSERT INTO [Outbox] (MobileNo,Message,SendingTime,IsFlash,IsSignature,IsRequestDelivery,IsReSet,IsRead) " & _
                                         "values ('" & strMobArr(i).Replace("'", "''") & "','" & Trim(strAddSign.Replace("'", "''")) & "',#" & _
-                                                Now & "#," & chkFlashMsg.Checked & "," & chkSignature.Checked & "," & chkRequestDel.Checked & ",0,0)")
+                                                Now.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#," & chkFlashMsg.Checked & "," & chkSignature.Checked & "," & chkRequestDel.Checked & ",0,0)")
                         End If
                         ' Only Isforwarded = 2 marks the Outbox row identified by MessageId as
                         ' forwarded. The update runs once for every recipient.
@@ -907,6 +912,7 @@ Public Class frmSendSMS
 
     Private Sub btnTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTemplate.Click
         If Panel1.Enabled = False Then Exit Sub
+        strMobNo = Trim(txtMobNos.Text)
         frmTemplate.MdiParent = frmMain
         frmTemplate.Show()
     End Sub
@@ -970,11 +976,13 @@ Public Class frmSendSMS
 
     Private Function ChkMobileField() As Boolean
         Try
+            ' Every filled cell must be a number; blank cells, which btnFileOk_Click skips, decide
+            ' nothing, so a column with no number at all is refused too.
             For incm As Integer = 0 To dts.Tables(0).Rows.Count - 1
                 If IsNumeric(dts.Tables(0).Rows(incm).Item(cmbFields.SelectedIndex)) Then
                     ChkMobileField = True
-                Else
-                    ChkMobileField = False
+                ElseIf Not IsDBNull(dts.Tables(0).Rows(incm).Item(cmbFields.SelectedIndex)) Then
+                    Return False
                 End If
             Next
 

@@ -18,6 +18,10 @@ Public Class frmSentBox
 
     Dim wChange As Boolean = False
 
+    ' The Fwd column's two images, read from disk for the first cell that shows each and shared
+    ' by every row and repaint after that.
+    Dim imgFwd, imgSpacer As Image
+
     Private Shared start As Short = 0
 
     Private Sub frmSentBox_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -110,7 +114,8 @@ Public Class frmSentBox
                 chkAll.Visible = True
                 dtgOutbox.DataSource = oDs.Tables(0)
                 SetOutboxGrid()
-                BtnEnable(True)
+                ' View and Delete stay disabled while the detail panel is open.
+                BtnEnable(Not grpDetail.Visible)
                 ' The Checked column is unbound, so rebinding resets every tick box. Re-applying
                 ' the header box restores "select all" on the fresh rows.
                 If chkAll.Checked = True Then
@@ -129,7 +134,10 @@ Public Class frmSentBox
             SetSelectedGrid(strChecked)
         Catch ex As Exception
             WriteErrorLog(Now, ex.Message)
+            ' The timer waits while the box is open, so a failing refresh shows one box at a time.
+            Timer1.Stop()
             MessageBox.Show(ex.Message, "Sentbox", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Timer1.Start()
         End Try
 
     End Sub
@@ -527,16 +535,18 @@ Atest:
             e.Value = e.Value.Replace(vbCrLf, " ")
         End If
         ' The forward icon is chosen per row from IsForwarded each time the cell is painted, so it
-        ' follows every rebind without a separate pass.
+        ' follows every rebind without a separate pass; the image itself is read only once.
         If dtgOutbox.Columns(e.ColumnIndex).Name = "Fwd" Then
             Dim appPath As String = Application.ExecutablePath
 
             appPath = appPath.Substring(0, appPath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
             If dtgOutbox.Rows(e.RowIndex).Cells("Isforwarded").Value.ToString.ToLower = "true" Then
-                e.Value = System.Drawing.Image.FromFile(appPath & "fwd.ico")
+                If imgFwd Is Nothing Then imgFwd = System.Drawing.Image.FromFile(appPath & "fwd.ico")
+                e.Value = imgFwd
             Else
-                e.Value = System.Drawing.Image.FromFile(appPath & "spacer.gif")
+                If imgSpacer Is Nothing Then imgSpacer = System.Drawing.Image.FromFile(appPath & "spacer.gif")
+                e.Value = imgSpacer
             End If
 
         End If

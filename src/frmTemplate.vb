@@ -575,8 +575,9 @@ Public Class frmTemplate
                 Else
                     Dim CateAdp2 As OleDbDataAdapter
                     Dim CateDs2 As DataSet
-                    ' In add mode any existing category with the same name blocks the insert.
-                    CateAdp2 = New OleDbDataAdapter("select CategoryName from CategoryMaster where Categoryname='" & txtCategory.Text.Replace("'", "''") & "'", cn)
+                    ' In add mode any existing category with the same name, as it is saved (trimmed),
+                    ' blocks the insert.
+                    CateAdp2 = New OleDbDataAdapter("select CategoryName from CategoryMaster where Categoryname='" & Trim(txtCategory.Text.Replace("'", "''")) & "'", cn)
                     CateDs2 = New DataSet()
                     CateAdp2.Fill(CateDs2)
                     If CateDs2.Tables(0).Rows.Count > 0 Then
@@ -597,7 +598,7 @@ Public Class frmTemplate
                     Dim CateDs2 As DataSet
                     ' In edit mode the category's own row is excluded, so saving it unchanged is
                     ' allowed.
-                    CateAdp2 = New OleDbDataAdapter("select CategoryName from CategoryMaster where Categoryname='" & txtCategory.Text.Replace("'", "''") & "' and CategoryID<>" & lngCatID & "", cn)
+                    CateAdp2 = New OleDbDataAdapter("select CategoryName from CategoryMaster where Categoryname='" & Trim(txtCategory.Text.Replace("'", "''")) & "' and CategoryID<>" & lngCatID & "", cn)
                     CateDs2 = New DataSet()
                     CateAdp2.Fill(CateDs2)
                     If CateDs2.Tables(0).Rows.Count > 0 Then

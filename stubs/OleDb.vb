@@ -199,7 +199,8 @@ Namespace Global.System.Data.OleDb
                         Return "(strftime('%d/%m/%Y ', " & col & ") || printf('%02d', (" & hour & " + 11) % 12 + 1)" &
                                " || strftime(':%M:%S ', " & col & ") || CASE WHEN " & hour & " < 12 THEN 'AM' ELSE 'PM' END)"
                     ElseIf m.Groups("date").Success Then
-                        Return "'" & Date.Parse(m.Groups("date").Value).ToString("yyyy-MM-dd HH:mm:ss") & "'"
+                        ' Jet reads a date literal month first, whatever the machine's date format.
+                        Return "'" & Date.Parse(m.Groups("date").Value, Globalization.CultureInfo.InvariantCulture).ToString("yyyy-MM-dd HH:mm:ss") & "'"
                     ElseIf m.Groups("true").Success Then
                         Return "1"
                     ElseIf m.Groups("false").Success Then

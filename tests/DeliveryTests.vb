@@ -8,13 +8,15 @@ Public Class DeliveryTests
     Private ReadOnly gateway As Process
     Private ReadOnly port As Integer
     Private ReadOnly gatewayLog As String = IO.Path.GetTempFileName()
+    ' "&" and "#" mean something in a URL, so the account reaches the gateway only when escaped.
+    Private Const GatewayPassword As String = "p&ss#1"
 
     Public Sub New()
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
         probe.Stop()
-        gateway = Process.Start(New ProcessStartInfo("mono", String.Join(" ", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Gateway.exe"), port, "demo", "secret", gatewayLog)) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        gateway = Process.Start(New ProcessStartInfo("mono", String.Join(" ", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Gateway.exe"), port, "demo", GatewayPassword, gatewayLog)) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         For i = 1 To 100
             Try
                 Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
@@ -32,7 +34,7 @@ Public Class DeliveryTests
     ' before ProgramTest has pointed Application.StartupPath at the test's folder.
     Private Shared Sub SetAccount()
         MdlSettings.UserId = "demo"
-        MdlSettings.Password = "secret"
+        MdlSettings.Password = GatewayPassword
         MdlSettings.SenderId = "SNDR"
     End Sub
 
@@ -113,7 +115,7 @@ Public Class DeliveryTests
         main.mnuConfiguration.PerformClick()
         Dim conf = MyProject.Forms.frmConfiguration
         conf.txtUserId.Text = "demo"
-        conf.txtPassword.Text = "secret"
+        conf.txtPassword.Text = GatewayPassword
         conf.txtSenderId.Text = "SNDR"
         conf.txtSMS.Text = "10"
         Answer(Sub() conf.btnSave.PerformClick())
@@ -128,11 +130,12 @@ Public Class DeliveryTests
         conf.txtUserId.Text = "demo"
         conf.txtSenderId.Text = "SNDR"
         conf.txtSMS.Text = "5"
-        conf.txtPassword.Text = "secret"
+        conf.txtPassword.Text = GatewayPassword
         Assert.Equal({"Test URL Successed"}, Answer(Sub() TypeInto("Bulk SMS Sender", "9876543210", Sub() conf.btnTestUrl.PerformClick())))
+        Assert.Equal({"Test URL Successed"}, Answer(Sub() TypeInto("Bulk SMS Sender", "+919876543210", Sub() conf.btnTestUrl.PerformClick())))
         conf.txtPassword.Text = "wrong"
         Assert.Equal({"ERROR#Invalid userid or password"}, Answer(Sub() TypeInto("Bulk SMS Sender", "9876543210", Sub() conf.btnTestUrl.PerformClick())))
-        Assert.Equal(1, IO.File.ReadAllLines(gatewayLog).Length)
+        Assert.Equal({"9876543210", "+919876543210"}, IO.File.ReadAllLines(gatewayLog).Select(Function(line) line.Split(vbTab)(2)))
     End Sub
 
 End Class

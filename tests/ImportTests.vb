@@ -41,11 +41,21 @@ Public Class ImportTests
             ChooseFile(send.FileDlg, DataFile(file), Sub() send.btnBrowse.PerformClick())
             send.cmbFields.SelectedIndex = 0
             Assert.Equal({"Please select the field which has Valid Mobile Numbers"}, Answer(Sub() send.btnFileOk.PerformClick()))
+            ' The last number is good, but 98765x00 above it is not.
             send.cmbFields.SelectedIndex = 2
-            send.btnFileOk.PerformClick()
-            Assert.Equal("9876500001,9876500002,9876500003,98765x00,9876500001,+919876500004", send.txtMobNos.Text)
+            Assert.Equal({"Please select the field which has Valid Mobile Numbers"}, Answer(Sub() send.btnFileOk.PerformClick()))
+            Assert.Equal("", send.txtMobNos.Text)
             MyProject.Forms.frmMain.Dispose()
         Next
+        ' A column of numbers whose last cell is blank.
+        OpenMain().mnuSendSMS.PerformClick()
+        Dim screen = MyProject.Forms.frmSendSMS
+        screen.btnImport.PerformClick()
+        screen.rbtnCSV.Checked = True
+        ChooseFile(screen.FileDlg, DataFile("numbers.csv"), Sub() screen.btnBrowse.PerformClick())
+        screen.cmbFields.SelectedIndex = 1
+        Assert.Empty(Answer(Sub() screen.btnFileOk.PerformClick()))
+        Assert.Equal("9876500001,+919876500004", screen.txtMobNos.Text)
     End Sub
 
 End Class

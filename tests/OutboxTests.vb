@@ -104,6 +104,8 @@ Public Class OutboxTests
         f = OpenOutbox()
         ' fwd.ico is 16x16, spacer.gif 1x1; the new message is listed first.
         Assert.Equal({1, 16}, f.dtgOutbox.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.Cells("Fwd").FormattedValue, Drawing.Image).Width))
+        ' Painting a cell again reads no new image from disk.
+        Assert.Same(f.dtgOutbox.Rows(1).Cells("Fwd").FormattedValue, f.dtgOutbox.Rows(1).Cells("Fwd").FormattedValue)
     End Sub
 
     <Fact>

@@ -78,6 +78,10 @@ Public Class SearchTests
         Assert.True(screen.Visible)
         Assert.Equal({"Bob"}, Column(screen.dtgSearch, "Name"))
         Assert.Equal({"Carl,Goa"}, Rows("SELECT Name, City FROM AddressBook WHERE Name = 'Carl'"))
+        ' Searched once again, not at each later activation: the tick stays.
+        screen.dtgSearch.Rows(0).Cells(1).Value = True
+        Assert.Empty(Answer(Sub() RaiseActivated(screen)))
+        Assert.Equal(True, screen.dtgSearch.Rows(0).Cells(1).Value)
     End Sub
 
 End Class

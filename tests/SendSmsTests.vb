@@ -29,6 +29,20 @@ Public Class SendSmsTests
         Assert.Equal({Row("9876543210", "It's on" & vbCrLf & "at 5"), Row("+447700900123", "It's on" & vbCrLf & "at 5")}, Outbox())
         Assert.True(sms.IsDisposed)
         Assert.True(MyProject.Forms.frmOutbox.Visible)
+
+        ' On a machine that writes dates day first, the time is stored as it is.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Dim before = Now
+            sms = OpenSendSms()
+            sms.txtMobNos.Text = "9876543210"
+            sms.txtMessage.Text = "Later"
+            Assert.Empty(Send(sms))
+            Assert.InRange(CDate(Query("SELECT SendingTime FROM Outbox WHERE Message = 'Later'").Rows(0)(0)), before.AddSeconds(-1), Now)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
@@ -134,12 +148,19 @@ Public Class SendSmsTests
         AddContact("Anil", "9800000001")
         AddGroup("Family", "Anil")
         AddGroup("Empty")
+        AddGroup("Zero")
         sms.rbtnIndividual.PerformClick()
         Assert.Equal({"Please Select any one to Send SMS"}, Answer(Sub() sms.btnSelect.PerformClick()))
         sms.rbtnGroup.PerformClick()
         Assert.Equal(Drawing.Color.Blue, sms.dtgAddBook.Rows(0).Cells(2).Style.ForeColor)
         Tick(sms, 0, 1)
         Assert.Equal({"Empty Group does not have Mobile Numbers"}, Answer(Sub() sms.btnSelect.PerformClick()))
+        Assert.Equal("", sms.txtMobNos.Text)
+        ' An empty group after one with members: Family's number is not kept for later.
+        sms.dtgAddBook.Rows(0).Cells(1).Value = False
+        Tick(sms, 2)
+        Assert.Equal({"Zero Group does not have Mobile Numbers"}, Answer(Sub() sms.btnSelect.PerformClick()))
+        RaiseActivated(sms)
         Assert.Equal("", sms.txtMobNos.Text)
         sms.btnCancel.PerformClick()
         Assert.False(sms.GroupBox1.Visible)
@@ -194,7 +215,7 @@ Public Class SendSmsTests
         Assert.Equal("Meet", sms.GetTemplete)
         ' Windows activates the send screen when the template screen goes; Mono raises Activated
         ' for an MDI child only when its handle is made, so the test raises it.
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(sms, {EventArgs.Empty})
+        RaiseActivated(sms)
         Assert.Equal("9800000001", sms.txtMobNos.Text)
         Assert.Equal("", MdlSettings.strMobNo)
         Assert.Equal("Wishes", sms.cmbCategory.Text)
@@ -248,6 +269,18 @@ Public Class SendSmsTests
         sms.chkSignature.Checked = True
         Send(sms)
         Assert.Equal({Row("9800000001", "See you" & vbCrLf & "Regards, Ravi", signature:=True)}, Outbox())
+
+        ' Declining the second segment leaves the message as typed, so the signature goes once.
+        ClearTables()
+        SaveQuery("INSERT INTO Signature (Signature) VALUES ('Regards, Ravi')")
+        sms = OpenSendSms()
+        sms.txtMobNos.Text = "9800000001"
+        sms.txtMessage.Text = New String("a"c, 200)
+        sms.chkSignature.Checked = True
+        Send(sms, DialogResult.No)
+        Assert.Equal(New String("a"c, 200), sms.txtMessage.Text)
+        Send(sms, DialogResult.Yes)
+        Assert.Equal({Row("9800000001", New String("a"c, 160), signature:=True), Row("9800000001", New String("a"c, 40) & vbCrLf & "Regards, Ravi", signature:=True)}, Outbox())
     End Sub
 
     <Fact>

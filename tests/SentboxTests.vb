@@ -92,6 +92,8 @@ Public Class SentboxTests
         f = OpenSentbox()
         ' fwd.ico is 16x16, spacer.gif 1x1.
         Assert.Equal({16, 1}, f.dtgOutbox.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.Cells("Fwd").FormattedValue, Drawing.Image).Width))
+        ' Painting a cell again reads no new image from disk.
+        Assert.Same(f.dtgOutbox.Rows(0).Cells("Fwd").FormattedValue, f.dtgOutbox.Rows(0).Cells("Fwd").FormattedValue)
     End Sub
 
     <Fact>

@@ -73,6 +73,14 @@ Module UI
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The screen's Activated, as when it comes to the front again: Windows raises it then, Mono
+    ''' raises it for an MDI child only when its handle is made.
+    ''' </summary>
+    Sub RaiseActivated(ByVal frm As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>One tick of the timer, as if its interval had passed.</summary>
     Sub Tick(ByVal timer As Timer)
         GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})

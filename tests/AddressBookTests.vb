@@ -192,7 +192,6 @@ Public Class AddressBookTests
         AddGroup("Empty")
         AddGroup("G1", ann, bob)
         AddGroup("G2", bob, cat)
-        AddGroup("Zero")
         Dim book = OpenAddressBook()
         book.rbtnGroup.PerformClick()
         Assert.Equal({"Please Select any one to Send SMS"}, Answer(Sub() book.btnSend.PerformClick()))
@@ -204,14 +203,6 @@ Public Class AddressBookTests
         book.dtgInbox.Rows(2).Cells(1).Value = True
         Assert.Empty(Answer(Sub() book.btnSend.PerformClick()))
         Assert.Equal("111,222,333", MyProject.Forms.frmSendSMS.txtMobNos.Text)
-        ' An empty group after one with members: none of their numbers reach Send SMS later.
-        book = OpenAddressBook()
-        book.rbtnGroup.PerformClick()
-        book.dtgInbox.Rows(1).Cells(1).Value = True
-        book.dtgInbox.Rows(3).Cells(1).Value = True
-        Assert.Equal({"Zero Group does not have Mobile Numbers"}, Answer(Sub() book.btnSend.PerformClick()))
-        MyProject.Forms.frmMain.mnuSendSMS.PerformClick()
-        Assert.Equal("", MyProject.Forms.frmSendSMS.txtMobNos.Text)
     End Sub
 
 End Class

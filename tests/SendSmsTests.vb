@@ -206,8 +206,7 @@ Public Class SendSmsTests
         Assert.Equal({"Meet|See you|" & TemplateTests.CategoryID("Wishes")}, TemplateTests.Rows("select TemplateName, TemplateMessage, CategoryID from TemplateMast where TemplateName='Meet'"))
         Assert.Equal("1", sms.GetCategory)
         Assert.Equal("Meet", sms.GetTemplete)
-        ' Windows activates the send screen when the template screen goes; Mono raises Activated
-        ' for an MDI child only when its handle is made, so the test raises it.
+        ' Windows activates the send screen when the template screen goes.
         RaiseActivated(sms)
         Assert.Equal("9800000001", sms.txtMobNos.Text)
         Assert.Equal("", MdlSettings.strMobNo)

@@ -30,7 +30,7 @@ Partial Class frmHome
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.gbMessageCounter = New System.Windows.Forms.GroupBox()
         Me.btnReset = New System.Windows.Forms.Button()
-        Me.lblAddBook = New System.Windows.Forms.Label()
+        Me.lblSentBox = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.GroupBox1.SuspendLayout()
         Me.gbMessageCounter.SuspendLayout()
@@ -83,7 +83,7 @@ Partial Class frmHome
         'gbMessageCounter
         '
         Me.gbMessageCounter.Controls.Add(Me.btnReset)
-        Me.gbMessageCounter.Controls.Add(Me.lblAddBook)
+        Me.gbMessageCounter.Controls.Add(Me.lblSentBox)
         Me.gbMessageCounter.Controls.Add(Me.Label6)
         Me.gbMessageCounter.Location = New System.Drawing.Point(190, 268)
         Me.gbMessageCounter.Name = "gbMessageCounter"
@@ -101,14 +101,14 @@ Partial Class frmHome
         Me.btnReset.Text = "Reset Counter"
         Me.btnReset.UseVisualStyleBackColor = True
         '
-        'lblAddBook
+        'lblSentBox
         '
-        Me.lblAddBook.BackColor = System.Drawing.Color.White
-        Me.lblAddBook.Location = New System.Drawing.Point(119, 21)
-        Me.lblAddBook.Name = "lblAddBook"
-        Me.lblAddBook.Size = New System.Drawing.Size(72, 19)
-        Me.lblAddBook.TabIndex = 7
-        Me.lblAddBook.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.lblSentBox.BackColor = System.Drawing.Color.White
+        Me.lblSentBox.Location = New System.Drawing.Point(119, 21)
+        Me.lblSentBox.Name = "lblSentBox"
+        Me.lblSentBox.Size = New System.Drawing.Size(72, 19)
+        Me.lblSentBox.TabIndex = 7
+        Me.lblSentBox.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label6
         '
@@ -148,6 +148,6 @@ Partial Class frmHome
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents gbMessageCounter As System.Windows.Forms.GroupBox
     Friend WithEvents btnReset As System.Windows.Forms.Button
-    Friend WithEvents lblAddBook As System.Windows.Forms.Label
+    Friend WithEvents lblSentBox As System.Windows.Forms.Label
     Friend WithEvents Label6 As System.Windows.Forms.Label
 End Class

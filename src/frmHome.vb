@@ -1,9 +1,7 @@
-Imports PROJECT.Profile
 Imports System.Data.OleDb
 Public Class frmHome
 
     Private Sub frmHome_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim pro As New Xml(Application.StartupPath + "\Profile.xml")
         Try
 
             Call FrmSettings(Me)
@@ -44,7 +42,7 @@ Public Class frmHome
             Dim da As New OleDb.OleDbDataAdapter("SELECT count(*) FROM AddressBook where IsDeleted = 0 ", cn)
             Dim ds As New DataSet
             da.Fill(ds)
-            lblAddBook.Text = ds.Tables(0).Rows(0).Item(0)
+            lblSentBox.Text = ds.Tables(0).Rows(0).Item(0)
 
 
         Catch ex As Exception
@@ -71,8 +69,7 @@ Public Class frmHome
             Dim da As New OleDb.OleDbDataAdapter("SELECT count(*) FROM Outbox where Status=True And IsReset = 0", cn)
             Dim ds As New DataSet
             da.Fill(ds)
-            ' lblAddBook is the label beside "Total Sent SMS".
-            lblAddBook.Text = ds.Tables(0).Rows(0).Item(0)
+            lblSentBox.Text = ds.Tables(0).Rows(0).Item(0)
 
 
         Catch ex As Exception

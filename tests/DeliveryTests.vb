@@ -82,7 +82,7 @@ Public Class DeliveryTests
         Send(main)
         Assert.Equal({"9876500001 111", "12ab 110", "+919876500003 111", "9876500004 111"}, Outbox())
         Tick(MyProject.Forms.frmHome.Timer1)
-        Assert.Equal("4", MyProject.Forms.frmHome.lblAddBook.Text)
+        Assert.Equal("4", MyProject.Forms.frmHome.lblSentBox.Text)
         Assert.Equal("0", MyProject.Forms.frmHome.lblOutBox.Text)
     End Sub
 

@@ -18,9 +18,9 @@ Public Class HomeTests
         OpenMain()
         Dim home = MyProject.Forms.frmHome
         Assert.Equal("2", home.lblOutBox.Text)
-        Assert.Equal("3", home.lblAddBook.Text)
+        Assert.Equal("3", home.lblSentBox.Text)
         home.btnReset.PerformClick()
-        Assert.Equal("0", home.lblAddBook.Text)
+        Assert.Equal("0", home.lblSentBox.Text)
         Assert.Equal("2", home.lblOutBox.Text)
     End Sub
 

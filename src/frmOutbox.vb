@@ -43,7 +43,7 @@ Public Class frmOutbox
 
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim num As Integer
+        Dim i As Integer
         ' The designer interval of 10 ms makes the first load almost immediate. Later ticks run
         ' every 10 seconds.
         If start = 0 Then
@@ -57,8 +57,8 @@ Public Class frmOutbox
             ' While any row is checked the refresh is skipped, so reloading the grid never wipes
             ' the user's ticks. A delete sets fDel to force one refresh past this check.
             If dtgOutbox.Rows.Count > 0 And Not fDel Then
-                For num = 0 To dtgOutbox.Rows.Count - 1
-                    If dtgOutbox.Rows(num).Cells("Checked").Value = True Then
+                For i = 0 To dtgOutbox.Rows.Count - 1
+                    If dtgOutbox.Rows(i).Cells("Checked").Value = True Then
                         Exit Sub
                     End If
                 Next
@@ -173,7 +173,7 @@ NextStep:
 
 
     Private Sub SetFwdColumn()
-        Dim num As Integer
+        Dim i As Integer
         Dim path As String
 
 
@@ -188,14 +188,12 @@ NextStep:
             path = path.Substring(0, path.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
 
             dtgOutbox.Columns("IsForwarded").Visible = False
-            For num = 0 To dtgOutbox.Rows.Count - 1
-                If dtgOutbox.Rows(num).Cells("Isforwarded").Value.ToString.ToLower = "true" Then
-                    Dim imgImage As Image = Drawing.Image.FromFile(path & "fwd.ico")
-                    dtgOutbox.Rows(num).Cells("Fwd").Value = imgImage
+            For i = 0 To dtgOutbox.Rows.Count - 1
+                If dtgOutbox.Rows(i).Cells("Isforwarded").Value.ToString.ToLower = "true" Then
+                    dtgOutbox.Rows(i).Cells("Fwd").Value = Drawing.Image.FromFile(path & "fwd.ico")
 
                 Else
-                    Dim imgImage As Image = Drawing.Image.FromFile(path & "spacer.gif")
-                    dtgOutbox.Rows(num).Cells("Fwd").Value = imgImage
+                    dtgOutbox.Rows(i).Cells("Fwd").Value = Drawing.Image.FromFile(path & "spacer.gif")
 
                 End If
             Next
@@ -242,8 +240,8 @@ NextStep:
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        Dim num As Integer
-        Dim num2 As Integer
+        Dim i As Integer
+        Dim j As Integer
 
         Try
 
@@ -272,9 +270,9 @@ NextStep:
                         If MessageBox.Show("Do you want to Delete All Messages?", "Outbox", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                             ' This covers only the rows in the grid, at most NOOFTHREAD, not every
                             ' outbox record.
-                            For num = 0 To dtgOutbox.Rows.Count - 1
+                            For i = 0 To dtgOutbox.Rows.Count - 1
 
-                                SaveQuery("Update Outbox set Isdeleted=1 where MessageID =" & dtgOutbox.Rows(num).Cells("MessageId").Value & "")
+                                SaveQuery("Update Outbox set Isdeleted=1 where MessageID =" & dtgOutbox.Rows(i).Cells("MessageId").Value & "")
                             Next
 
                             ' The checked rows stay in the grid until the refresh, so without fDel
@@ -288,9 +286,9 @@ NextStep:
 
 
                         If MessageBox.Show("Do you want to Delete All Selected Messages?", "Outbox", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                            For num2 = 0 To dtgOutbox.RowCount - 1
-                                If dtgOutbox.Rows(num2).Cells("Checked").Value = True Then
-                                    SaveQuery("Update Outbox set Isdeleted=1 where MessageID=" & dtgOutbox.Rows(num2).Cells("MessageId").Value & "")
+                            For j = 0 To dtgOutbox.RowCount - 1
+                                If dtgOutbox.Rows(j).Cells("Checked").Value = True Then
+                                    SaveQuery("Update Outbox set Isdeleted=1 where MessageID=" & dtgOutbox.Rows(j).Cells("MessageId").Value & "")
                                 End If
                             Next
                             fDel = True
@@ -314,10 +312,10 @@ NextStep:
     ''' On error the function returns False, the Boolean default.
     ''' </summary>
     Private Function ChkTemplate() As Boolean
-        Dim num As Integer
+        Dim i As Integer
         Try
-            For num = 0 To dtgOutbox.RowCount - 1
-                If dtgOutbox.Rows(num).Cells("Checked").Value = True Then
+            For i = 0 To dtgOutbox.RowCount - 1
+                If dtgOutbox.Rows(i).Cells("Checked").Value = True Then
                     Return True
                 End If
             Next
@@ -330,11 +328,11 @@ NextStep:
     End Function
 
     Private Sub chkAll_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAll.CheckedChanged
-        Dim num As Integer
+        Dim i As Integer
         Try
             If AddLoad = True Then Exit Sub
-            For num = 0 To dtgOutbox.RowCount - 1
-                dtgOutbox.Rows(num).Cells("Checked").Value = CBool(chkAll.Checked)
+            For i = 0 To dtgOutbox.RowCount - 1
+                dtgOutbox.Rows(i).Cells("Checked").Value = chkAll.Checked
             Next
         Catch ex As Exception
             WriteErrorLog(Now, ex.Message)
@@ -431,8 +429,7 @@ NextStep:
             col.HeaderText = "Fwd"
             col.Name = "Fwd"
             col.Width = 30
-            Dim imgImage As Image = Drawing.Image.FromFile(path & "spacer.gif")
-            col.Image = imgImage
+            col.Image = Drawing.Image.FromFile(path & "spacer.gif")
             dtgOutbox.Columns.Add(col)
             col.Dispose()
 
@@ -483,10 +480,10 @@ NextStep:
     ''' True when at least one row is unchecked. Unset cells count as unchecked.
     ''' </summary>
     Private Function UnChkTemplate() As Boolean
-        Dim num As Integer
+        Dim i As Integer
         Try
-            For num = 0 To dtgOutbox.RowCount - 1
-                If dtgOutbox.Rows(num).Cells("Checked").Value = False Then
+            For i = 0 To dtgOutbox.RowCount - 1
+                If dtgOutbox.Rows(i).Cells("Checked").Value = False Then
                     Return True
                 End If
             Next
@@ -570,18 +567,16 @@ NextStep:
     End Sub
 
     Private Sub dtgOutbox_ColumnWidthChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles dtgOutbox.ColumnWidthChanged
-        Dim dtg As DataGridView = dtgOutbox
         If wChange = True Then
 
-            ChkWidth = dtg.Columns("Checked").Width
-            FwdWidth = dtg.Columns("Fwd").Width
-            MessageWidth = dtg.Columns("Message").Width
-            MobileWidth = dtg.Columns("MobileNo").Width
-            DateWidth = dtg.Columns("Date").Width
-            StatusWidth = dtg.Columns("Status").Width
+            ChkWidth = dtgOutbox.Columns("Checked").Width
+            FwdWidth = dtgOutbox.Columns("Fwd").Width
+            MessageWidth = dtgOutbox.Columns("Message").Width
+            MobileWidth = dtgOutbox.Columns("MobileNo").Width
+            DateWidth = dtgOutbox.Columns("Date").Width
+            StatusWidth = dtgOutbox.Columns("Status").Width
 
         End If
-        dtg = Nothing
     End Sub
 
     Private Sub dtgOutbox_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgOutbox.CellFormatting

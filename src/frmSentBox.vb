@@ -1,5 +1,3 @@
-Imports PROJECT.Profile
-
 Public Class frmSentBox
     Private SelectedMsg As Integer = 0
     Private strChecked As String
@@ -9,12 +7,12 @@ Public Class frmSentBox
 
     Dim dtgX As Integer, dtgY As Integer
 
-    Dim ChkWidth As Integer = CInt(25)
-    Dim FwdWidth As Integer = CInt(35)
-    Dim MessageWidth As Integer = CInt(230)
-    Dim MobileWidth As Integer = CInt(80)
-    Dim DateWidth As Integer = CInt(120)
-    Dim StatusWidth As Integer = CInt(70)
+    Dim ChkWidth As Integer = 25
+    Dim FwdWidth As Integer = 35
+    Dim MessageWidth As Integer = 230
+    Dim MobileWidth As Integer = 80
+    Dim DateWidth As Integer = 120
+    Dim StatusWidth As Integer = 70
 
     Dim wChange As Boolean = False
 
@@ -59,14 +57,14 @@ Public Class frmSentBox
             ' Keeps the folder of the executable and adds images\. For example, C:\App\Sender.exe
             ' gives C:\App\images\.
             appPath = appPath.Substring(0, appPath.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1) & "images" & IO.Path.DirectorySeparatorChar
-            Dim columnA2 As New DataGridViewImageColumn
+            Dim col As New DataGridViewImageColumn
 
-            columnA2.HeaderText = "Fwd"
-            columnA2.Name = "Fwd"
-            columnA2.Width = 30
-            columnA2.Image = System.Drawing.Image.FromFile(appPath & "spacer.gif")
-            dtgOutbox.Columns.Add(columnA2)
-            columnA2.Dispose()
+            col.HeaderText = "Fwd"
+            col.Name = "Fwd"
+            col.Width = 30
+            col.Image = System.Drawing.Image.FromFile(appPath & "spacer.gif")
+            dtgOutbox.Columns.Add(col)
+            col.Dispose()
 
             dtgOutbox.Columns.Item("Fwd").Resizable = DataGridViewTriState.False
             dtgOutbox.Columns.Item("Checked").Resizable = DataGridViewTriState.False
@@ -162,10 +160,10 @@ Public Class frmSentBox
                     If rowd.Cells("MessageID").Value = Val(strID(i)) Then
                         rowd.Cells("Checked").Value = True
                         ' Leaves the row scan after the first match and moves on to the next ID.
-                        GoTo Atest
+                        GoTo NextStep
                     End If
                 Next
-Atest:
+NextStep:
             Next
             strChecked = ""
         Catch ex As Exception
@@ -214,11 +212,11 @@ Atest:
 
                 .Columns("MobileNo").HeaderText = "Mobile No"
 
-                .Columns("Checked").Width = CInt(ChkWidth)
+                .Columns("Checked").Width = ChkWidth
                 .Columns("Checked").Resizable = DataGridViewTriState.False
-                .Columns("Fwd").Width = CInt(FwdWidth)
+                .Columns("Fwd").Width = FwdWidth
                 .Columns("Fwd").Resizable = DataGridViewTriState.False
-                .Columns("Message").Width = CInt(MessageWidth)
+                .Columns("Message").Width = MessageWidth
                 ' Set after the initial widths are applied, so ColumnWidthChanged starts recording
                 ' widths from here on. Later refreshes re-apply the recorded Checked, Fwd and
                 ' Message widths, so a user resize survives rebinding.
@@ -334,8 +332,8 @@ Atest:
                     End If
                 ElseIf chkAll.Checked Then
                     If MessageBox.Show("Do you want to Delete All Messages?", "Sentbox", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                        For chnnel As Integer = 0 To dtgOutbox.Rows.Count - 1
-                            SaveQuery("Update Outbox set Isdeleted=1 where MessageID =" & dtgOutbox.Rows(chnnel).Cells("MessageId").Value & "")
+                        For i As Integer = 0 To dtgOutbox.Rows.Count - 1
+                            SaveQuery("Update Outbox set Isdeleted=1 where MessageID =" & dtgOutbox.Rows(i).Cells("MessageId").Value & "")
                         Next
                         fDel = True
                         Timer1_Tick(sender, e)
@@ -452,20 +450,20 @@ Atest:
     ''' </summary>
     Private Sub btnForward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForward.Click
         Try
-            Dim FrmSendSMS As New frmSendSMS
+            Dim frm As New frmSendSMS
 
-            FrmSendSMS.txtMessage.Text = txtDetailMsg.Text
-            FrmSendSMS.Isforwarded = 2
-            FrmSendSMS.MessageId = SelectedMsg
+            frm.txtMessage.Text = txtDetailMsg.Text
+            frm.Isforwarded = 2
+            frm.MessageId = SelectedMsg
 
-            FrmSendSMS.MdiParent = Me.MdiParent
+            frm.MdiParent = Me.MdiParent
             grpDetail.Visible = False
             dtgOutbox.Enabled = True
             ' The current screen is handed to disposeall before Actfrm is switched to the send
             ' screen.
             disposeall(Actfrm)
             Actfrm = "SendSMS"
-            FrmSendSMS.Show()
+            frm.Show()
             ChangeCtrlStatus(True)
             Exit Sub
         Catch ex As Exception
@@ -516,12 +514,12 @@ Atest:
     Private Sub dtgOutbox_ColumnWidthChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles dtgOutbox.ColumnWidthChanged
         With Me.dtgOutbox
             If wChange = True Then
-                ChkWidth = CInt(.Columns("Checked").Width)
-                FwdWidth = CInt(.Columns("Fwd").Width)
-                MessageWidth = CInt(.Columns("Message").Width)
-                MobileWidth = CInt(.Columns("MobileNo").Width)
-                DateWidth = CInt(.Columns("Date").Width)
-                StatusWidth = CInt(.Columns("Status").Width)
+                ChkWidth = .Columns("Checked").Width
+                FwdWidth = .Columns("Fwd").Width
+                MessageWidth = .Columns("Message").Width
+                MobileWidth = .Columns("MobileNo").Width
+                DateWidth = .Columns("Date").Width
+                StatusWidth = .Columns("Status").Width
             End If
         End With
     End Sub

@@ -62,7 +62,7 @@ Public Class frmAddressBook
     End Function
     Private Sub FillGrid(ByVal strChr As String)
         Try
-            Dim da As New OleDb.OleDbDataAdapter
+            Dim da As OleDb.OleDbDataAdapter
             If strChr = "All" Then
                 ' The tick column is IsDeleted under an empty alias. The WHERE clause keeps only
                 ' IsDeleted = 0 rows, so every row loads unticked.
@@ -167,7 +167,7 @@ Public Class frmAddressBook
     End Function
     Private Sub FillGroup(ByVal strChr1 As String)
         Try
-            Dim da As New OleDb.OleDbDataAdapter
+            Dim da As OleDb.OleDbDataAdapter
             If strChr1 = "All" Then
                 ' AddressCount counts only group members whose GroupDetail row is not deleted.
                 ' Deleting a contact here also flags its GroupDetail rows, so the count drops with
@@ -248,7 +248,7 @@ Public Class frmAddressBook
                         frmNewAddress.MdiParent = frmMain
                         frmNewAddress.Show()
                     ElseIf rbtnGroup.Checked = True Then
-                        Dim da As New OleDb.OleDbDataAdapter
+                        Dim da As OleDb.OleDbDataAdapter
                         ' This query only checks that at least one active contact exists; a group
                         ' is opened for editing only then.
                         da = New OleDb.OleDbDataAdapter("SELECT AddressID, IsDeleted as '' , Name, City, MobileNo " & _
@@ -309,7 +309,7 @@ Public Class frmAddressBook
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
         Try
             strMobNo = ""
-            Dim da As New OleDb.OleDbDataAdapter
+            Dim da As OleDb.OleDbDataAdapter
             ' This full contact query only tells an unticked grid apart from an empty address book
             ' in the messages below.
             da = New OleDb.OleDbDataAdapter("SELECT AddressID, IsDeleted as '' , Name, City, MobileNo " & _
@@ -403,9 +403,9 @@ Public Class frmAddressBook
     End Sub
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         Dim i As Integer
-        Dim strMobNo1 As String
+        Dim strAddressIDs As String
         Dim j As Integer
-        Dim strMobNo2 As String
+        Dim strGroupIDs As String
         Try
             If dtgInbox.Rows.Count > 0 Then
                 ' There are three paths. Nothing ticked deletes the highlighted row, a ticked
@@ -431,28 +431,28 @@ Public Class frmAddressBook
                 ElseIf chkAll.Checked = True Then
                     If rbtnIndividual.Checked = True Then
                         If MessageBox.Show("Do you want to Delete All Addresses?", "Address Book", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                            strMobNo1 = ""
+                            strAddressIDs = ""
                             For i = 0 To dtgInbox.RowCount - 1
                                 If dtgInbox.Rows(i).Cells(1).Value = True Then
-                                    strMobNo1 = strMobNo1 + (dtgInbox.Rows(i).Cells(0).Value & ",")
+                                    strAddressIDs = strAddressIDs + (dtgInbox.Rows(i).Cells(0).Value & ",")
                                 End If
                             Next
-                            strMobNo1 = Mid(strMobNo1, 1, Len(strMobNo1) - 1)
-                            SaveQuery("Update AddressBook set Isdeleted=1 where AddressID in (" & strMobNo1 & ")")
-                            SaveQuery("Update GroupDetail set isdeleted =1 where AddressID in (" & strMobNo1 & ")")
+                            strAddressIDs = Mid(strAddressIDs, 1, Len(strAddressIDs) - 1)
+                            SaveQuery("Update AddressBook set Isdeleted=1 where AddressID in (" & strAddressIDs & ")")
+                            SaveQuery("Update GroupDetail set isdeleted =1 where AddressID in (" & strAddressIDs & ")")
                             FillGrid("All")
                         End If
                     ElseIf rbtnGroup.Checked = True Then
                         If MessageBox.Show("Do you want to Delete All Groups?", "Address Book", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                            strMobNo2 = ""
+                            strGroupIDs = ""
                             For j = 0 To dtgInbox.RowCount - 1
                                 If dtgInbox.Rows(j).Cells(1).Value = True Then
-                                    strMobNo2 = strMobNo2 + (dtgInbox.Rows(j).Cells(0).Value & ",")
+                                    strGroupIDs = strGroupIDs + (dtgInbox.Rows(j).Cells(0).Value & ",")
                                 End If
                             Next
-                            strMobNo2 = Mid(strMobNo2, 1, Len(strMobNo2) - 1)
-                            SaveQuery("Update GroupMaster set Isdeleted=1 where isdeleted = 0 and GroupID in (" & strMobNo2 & ")")
-                            SaveQuery("Update GroupDetail set Isdeleted=1 where ISDeleted = 0 and GroupID in (" & strMobNo2 & ")")
+                            strGroupIDs = Mid(strGroupIDs, 1, Len(strGroupIDs) - 1)
+                            SaveQuery("Update GroupMaster set Isdeleted=1 where isdeleted = 0 and GroupID in (" & strGroupIDs & ")")
+                            SaveQuery("Update GroupDetail set Isdeleted=1 where ISDeleted = 0 and GroupID in (" & strGroupIDs & ")")
                             FillGroup("All")
                         End If
                     End If
@@ -868,10 +868,6 @@ Public Class frmAddressBook
     Private Sub dtgInbox_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgInbox.CellFormatting
         If rbtnGroup.Checked = True Then
             If dtgInbox.Columns.Item(e.ColumnIndex).Name = "GroupName" Then
-                Dim da As New OleDb.OleDbDataAdapter
-                da = New OleDb.OleDbDataAdapter("SELECT GM.GroupID, GM.IsDeleted AS '', GM.GroupName, " & _
-                                   "(Select count(GD.AddressId) from GroupDetail GD where GD.GroupId=GM.GroupID and GD.Isdeleted=0) AS AddressCount " & _
-                                    "FROM GroupMaster AS GM WHERE GM.IsDeleted = 0 ", cn)
                 If dtgInbox.Rows(e.RowIndex).Cells("AddressCount").Value <= 0 Then
                     dtgInbox.Rows(e.RowIndex).Cells("GroupName").Style.ForeColor = Color.Blue
                 End If

@@ -1,5 +1,3 @@
-Option Explicit On
-Imports System.Data
 Imports System.Data.OleDb
 Public Class frmGroup
     Dim dtgX As Integer
@@ -40,7 +38,7 @@ Public Class frmGroup
             End If
             ' New and Open are enabled only when the address book has at least one active contact.
             Dim ds As New DataSet
-            Dim da As New OleDbDataAdapter
+            Dim da As OleDbDataAdapter
             da = New OleDbDataAdapter("SELECT AddressID, IsDeleted as '' , Name, City, MobileNo FROM AddressBook where IsDeleted = 0 ", cn)
             da.Fill(ds)
             If ds.Tables(0).Rows.Count > 0 Then
@@ -380,7 +378,6 @@ Public Class frmGroup
         Try
             Dim lngGId As Long
             Dim intG As Integer
-            Dim strQuery() As String
             If GrpAddMode = "Add" Then
                 If ValidationGroup() Then
                     SaveQuery("INSERT INTO GROUPMASTER (GROUPNAME) VALUES ('" & Trim(txtGroupName.Text.Replace("'", "''")) & "')")
@@ -388,8 +385,7 @@ Public Class frmGroup
                     ' holds only if the new group receives the largest ID.
                     lngGId = GetLastGroupID()
                     For intG = 0 To dtgSelectedAdd.Rows.Count - 1
-                        strQuery = {"INSERT INTO GROUPDETAIL (GROUPID,ADDRESSID) VALUES (", lngGId, ",", Val(dtgSelectedAdd.Rows(intG).Cells(0).Value), ")"}
-                        SaveQuery(String.Concat(strQuery))
+                        SaveQuery("INSERT INTO GROUPDETAIL (GROUPID,ADDRESSID) VALUES (" & lngGId & "," & Val(dtgSelectedAdd.Rows(intG).Cells(0).Value) & ")")
                     Next
                     MessageBox.Show("Group Create Successfully", "Group", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
@@ -397,14 +393,12 @@ Public Class frmGroup
                 End If
             ElseIf GrpAddMode = "Edit" Then
                 If ValidationGroup() Then
-                    strQuery = {"Update GROUPMASTER set GroupName='", Trim(txtGroupName.Text.Replace("'", "''")), "' where GroupID =", GroupID, ""}
-                    SaveQuery(String.Concat(strQuery))
+                    SaveQuery("Update GROUPMASTER set GroupName='" & Trim(txtGroupName.Text.Replace("'", "''")) & "' where GroupID =" & GroupID & "")
                     ' A hard delete rather than setting IsDeleted, so the detail rows are rebuilt
                     ' from dtgSelectedAdd alone.
                     SaveQuery("Delete from GrouPDetail where GroupID=" & GroupID & "")
                     For intG = 0 To dtgSelectedAdd.Rows.Count - 1
-                        strQuery = {"INSERT INTO GROUPDETAIL (GROUPID,ADDRESSID) VALUES (", GroupID, ",'", Trim(dtgSelectedAdd.Rows(intG).Cells(0).Value), "')"}
-                        SaveQuery(String.Concat(strQuery))
+                        SaveQuery("INSERT INTO GROUPDETAIL (GROUPID,ADDRESSID) VALUES (" & GroupID & ",'" & Trim(dtgSelectedAdd.Rows(intG).Cells(0).Value) & "')")
                     Next
                     MessageBox.Show("Group Update Successfully", "Group", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
@@ -515,7 +509,7 @@ Public Class frmGroup
         dtgOpen.HitTest(dtgX, dtgY)
         If dtgOpen.HitTest(dtgX, dtgY).RowIndex <> -1 Then
             Dim rs As New DataSet
-            Dim da As New OleDbDataAdapter
+            Dim da As OleDbDataAdapter
             da = New OleDbDataAdapter("SELECT AddressID, IsDeleted as '' , Name, City, MobileNo FROM AddressBook where IsDeleted = 0 ", cn)
             da.Fill(rs)
             If rs.Tables(0).Rows.Count > 0 Then
@@ -618,8 +612,6 @@ Public Class frmGroup
     ''' </summary>
     Private Sub dtgOpen_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgOpen.CellFormatting
         If dtgOpen.Columns(e.ColumnIndex).Name = "GroupName" Then
-            Dim oleAddCmd As New OleDb.OleDbDataAdapter
-            oleAddCmd = New OleDb.OleDbDataAdapter("SELECT GM.GroupID, GM.IsDeleted AS '', GM.GroupName, (Select count(GD.AddressId) from GroupDetail GD where GD.GroupId=GM.GroupID and GD.Isdeleted=0) AS AddressCount FROM GroupMaster AS GM WHERE GM.IsDeleted = 0 ", cn)
             If dtgOpen.Rows(e.RowIndex).Cells("AddressCount").Value <= 0 Then
                 dtgOpen.Rows(e.RowIndex).Cells("GroupName").Style.ForeColor = Color.Blue
             End If

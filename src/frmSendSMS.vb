@@ -2,7 +2,6 @@ Imports System.Data.OleDb
 Public Class frmSendSMS
 
 
-    Dim smsObj As New Object()
     Dim addLoad As Boolean
     Dim dts As New DataSet
     Public Isforwarded As Integer
@@ -743,11 +742,11 @@ Public Class frmSendSMS
 
             If Trim(txtMessage.Text) = "" Then
                 If chkTemplate.Checked = True Then
-                    If cmbCategory.Text.ToString = "" Then
+                    If cmbCategory.Text = "" Then
                         MessageBox.Show("Please select Category", "Send SMS", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Return False
                     End If
-                    If cmbTemplate.Text.ToString = "" Then
+                    If cmbTemplate.Text = "" Then
                         MessageBox.Show("Please select Template", "Send SMS", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Return False
                     End If
@@ -757,7 +756,7 @@ Public Class frmSendSMS
                 End If
             End If
             ' Line breaks are subtracted so each counts once toward the 70-character flash limit.
-            If chkFlashMsg.Checked = True And Trim(txtMessage.TextLength) - cnt > 70 Then
+            If chkFlashMsg.Checked = True And txtMessage.TextLength - cnt > 70 Then
                 MessageBox.Show("Length of Flash Message should not be greater than 70 Character", "Send SMS", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtMessage.Focus()
                 Return False
@@ -781,7 +780,7 @@ Public Class frmSendSMS
                     ' Only the first column of the first row of the signature table is used,
                     ' placed on a new line after the message. If there is no row, the signature is
                     ' empty.
-                    strSignature = CStr(vbNewLine & dts.Tables(0).Rows(0).Item(0))
+                    strSignature = vbNewLine & dts.Tables(0).Rows(0).Item(0)
                 Else
                     strSignature = ""
                 End If
@@ -840,7 +839,6 @@ Public Class frmSendSMS
     Private Sub FillGroup()
         Dim dta As OleDbDataAdapter
         Try
-            dta = New OleDbDataAdapter
             ' Same four-column layout as FillAddressBook, with the active member count in column 3
             ' in place of the mobile number.
             dta = New OleDbDataAdapter("SELECT GM.GroupID, GM.IsDeleted AS '', GM.GroupName, " & _
@@ -1184,11 +1182,9 @@ Public Class frmSendSMS
         ' Counting is skipped while the form fills the box itself, so cnt keeps its last value.
         If addLoad = True Then Exit Sub
         Dim strDiv As String
-        Dim SngSet As Double
-        Dim val As Int16 = 0
+        Dim pos As Int16 = 0
         Dim strMsg As String = ""
         Dim strText As String = ""
-        Dim strhold As String = ""
         ' cnt counts the CR characters, so each CRLF line break is counted as one character.
         cnt = 0
         Dim intFirstLetter As Long = 0
@@ -1196,11 +1192,11 @@ Public Class frmSendSMS
         strMsg = txtMessage.Text
         While strMsg <> ""
 
-            val = InStr(strMsg, vbCr)
-            If val > 0 Then
+            pos = InStr(strMsg, vbCr)
+            If pos > 0 Then
 
                 cnt = cnt + 1
-                strMsg = Mid(strMsg, val + 1, Len(strMsg))
+                strMsg = Mid(strMsg, pos + 1, Len(strMsg))
 
             Else
                 strMsg = ""
@@ -1222,8 +1218,6 @@ Public Class frmSendSMS
                 intNxtLetter = 255
                 strText = ""
                 strDiv = Replace(txtMessage.Text, vbNewLine, Chr(10))
-                SngSet = Len(txtMessage.Text) / 255
-                SngSet = System.Math.Ceiling(SngSet)
                 strText = Mid(strDiv, intFirstLetter + 1, intNxtLetter)
                 txtMessage.Text = Replace(strText, Chr(10), vbNewLine)
             End If
@@ -1258,14 +1252,11 @@ Public Class frmSendSMS
                     End If
                 Next
                 Dim arr() As String
-                Dim myBlock As String
                 Dim block As String
                 arr = strMob.Split(","c)
                 For i = 0 To arr.Length - 1
 
-                    myBlock = arr(i).ToString
-
-                    block = myBlock
+                    block = arr(i)
 
                     ' Every comma-separated entry must be non-empty and may have "+" only as its
                     ' first character. Example: "+4471,123" passes, while "12+3", "123,,456" and a
@@ -1353,10 +1344,6 @@ Public Class frmSendSMS
     Private Sub dtgAddBook_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgAddBook.CellFormatting
         If rbtnGroup.Checked = True Then
             If dtgAddBook.Columns(e.ColumnIndex).Name = "GroupName" Then
-                Dim dta As New OleDbDataAdapter
-                dta = New OleDbDataAdapter("SELECT GM.GroupID, GM.IsDeleted AS '', GM.GroupName, " & _
-                                                            "(Select count(GD.AddressId) from GroupDetail GD where GD.GroupId=GM.GroupID and GD.Isdeleted=0) AS AddressCount FROM GroupMaster AS GM " & _
-                                                           "WHERE GM.IsDeleted = 0 ", cn)
                 If dtgAddBook.Rows(e.RowIndex).Cells("AddressCount").Value <= 0 Then
                     dtgAddBook.Rows(e.RowIndex).Cells("GroupName").Style.ForeColor = Color.Blue
                 End If
@@ -1365,17 +1352,16 @@ Public Class frmSendSMS
     End Sub
 
     Private Sub chkFlashMsg_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFlashMsg.CheckedChanged
-        Dim val As Int16 = 0
+        Dim pos As Int16 = 0
         Dim strMsg As String = ""
-        Dim strText As String = ""
         cnt = 0
         strMsg = txtMessage.Text
         While strMsg <> ""
-            val = InStr(strMsg, vbCr)
-            If val > 0 Then
+            pos = InStr(strMsg, vbCr)
+            If pos > 0 Then
 
                 cnt = cnt + 1
-                strMsg = Mid(strMsg, val + 1, Len(strMsg))
+                strMsg = Mid(strMsg, pos + 1, Len(strMsg))
 
             Else
                 strMsg = ""
@@ -1383,7 +1369,7 @@ Public Class frmSendSMS
         End While
         ' Refuses to turn flash on while the text is over 70 counted characters. Setting Checked
         ' back to False runs this handler again, which restores the 255 limit.
-        If chkFlashMsg.Checked = True And Trim(txtMessage.TextLength) - cnt > 70 Then
+        If chkFlashMsg.Checked = True And txtMessage.TextLength - cnt > 70 Then
             MessageBox.Show("Length of Flash Message should not be greater than 70 Character", "Send SMS", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             chkFlashMsg.Checked = False
             txtMessage.Focus()

@@ -34,17 +34,11 @@ Public Class frmConfiguration
         Try
 
             If Validation() = True Then
-                Dim oXML
-                oXML = New PROJECT.Profile.Xml(Application.StartupPath & "\Profile.xml")
-
-                oXML = Nothing
-                oXML = New PROJECT.Profile.Xml(Application.StartupPath & "\Profile.xml")
-                oXML.setValue("DalbeLixSettings", "USERID", txtUserId.Text.Trim)
+                Dim oXML As New PROJECT.Profile.Xml(Application.StartupPath & "\Profile.xml")
+                oXML.SetValue("DalbeLixSettings", "USERID", txtUserId.Text.Trim)
                 oXML.SetValue("DalbeLixSettings", "PASSWORD", txtPassword.Text.Trim)
                 oXML.SetValue("DalbeLixSettings", "SENDERID", txtSenderId.Text.Trim)
                 oXML.SetValue("DalbeLixSettings", "NOOFTHREAD", txtSMS.Text.Trim)
-
-                oXML = Nothing
 
                 Dim oda As New OleDb.OleDbDataAdapter("select * from Signature", cn)
                 Dim ds As New DataSet
@@ -80,10 +74,7 @@ Public Class frmConfiguration
         ' Will check with Vbcrlf items and after enter key hit will increase the maxlength else the maxlength will remain same
         Dim lstLoc As Int16
         Dim lstPos As Int16
-        Dim lstTxt As String
-        Dim lstText As String = ""
-        lstTxt = ""
-        lstLoc = 0
+        Dim lstText As String
         lstLoc = 0
         lstText = Me.txtSignature.Text
         While lstText <> ""
@@ -153,18 +144,18 @@ Public Class frmConfiguration
             If Validation() = True Then
 
 
-                Dim cmdlinePotion As Point = New Point(Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height)
-                Dim UserIn As String = InputBox("Please enter 10 digits Mobile No", "Bulk SMS Sender", "", CInt((cmdlinePotion.X - 358) / 2), CInt((cmdlinePotion.Y - 150) / 2))
+                Dim workingArea As Point = New Point(Screen.PrimaryScreen.WorkingArea.Width, Screen.PrimaryScreen.WorkingArea.Height)
+                Dim UserIn As String = InputBox("Please enter 10 digits Mobile No", "Bulk SMS Sender", "", CInt((workingArea.X - 358) / 2), CInt((workingArea.Y - 150) / 2))
 
                 If ValidateMNo(UserIn) = True Then
 
                     Dim url As String
                     url = "http://www.smsgateway.example/gateway/sendsms.php?userid=#USERID#&password=#PASSWORD#&sender=#SENDER#&mobileno=#MOBILENO#&msg=#MSG#"
 
-                    url = Replace(url, "#USERID#", Uri.EscapeDataString(txtUserId.Text.Trim.ToString()))
-                    url = Replace(url, "#PASSWORD#", Uri.EscapeDataString(txtPassword.Text.Trim.ToString()))
-                    url = Replace(url, "#SENDER#", Uri.EscapeDataString(txtSenderId.Text.Trim.ToString()))
-                    url = Replace(url, "#MOBILENO#", Uri.EscapeDataString(UserIn.Trim.ToString()))
+                    url = Replace(url, "#USERID#", Uri.EscapeDataString(txtUserId.Text.Trim))
+                    url = Replace(url, "#PASSWORD#", Uri.EscapeDataString(txtPassword.Text.Trim))
+                    url = Replace(url, "#SENDER#", Uri.EscapeDataString(txtSenderId.Text.Trim))
+                    url = Replace(url, "#MOBILENO#", Uri.EscapeDataString(UserIn.Trim))
                     url = Replace(url, "#MSG#", "Test Message from Bulk SMS Sender")
                     Dim myWebRequest As Net.WebRequest = Net.WebRequest.Create(url)
                     Dim myWebResponse As Net.HttpWebResponse = myWebRequest.GetResponse()
@@ -183,8 +174,8 @@ Public Class frmConfiguration
                 Exit Sub
             End If
         Catch ex As Exception
-            MessageBox.Show("Test URL:" & ex.Message.ToString, "Test URL", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            WriteErrorLog(Now, "Test URL: " & ex.Message.ToString)
+            MessageBox.Show("Test URL:" & ex.Message, "Test URL", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            WriteErrorLog(Now, "Test URL: " & ex.Message)
         End Try
     End Sub
     Private Function ValidateMNo(ByVal No As String) As Boolean

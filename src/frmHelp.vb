@@ -1,6 +1,3 @@
-Imports BulkSMSSender.MdlSettings
-
-
 Public Class frmHelp
 
 #Region "Event Handlers"

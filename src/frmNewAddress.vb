@@ -1,9 +1,6 @@
 Imports System.Data.OleDb
 
 Public Class frmNewAddress
-    Dim ke As KeyPressEventArgs
-
-    Dim addLoad As Boolean
     Private Sub frmNewAddress_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Try
             FrmSettings(Me)
@@ -115,15 +112,15 @@ Public Class frmNewAddress
                 MessageBox.Show("Please Enter Contact Name", "Address Book", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtname.Focus()
                 Return False
-            ElseIf Trim(txtname.Text.Contains("_") Or txtname.Text.Contains("%") Or txtname.Text.Contains("[") Or txtname.Text.Contains("]")) Then
+            ElseIf (txtname.Text.Contains("_") Or txtname.Text.Contains("%") Or txtname.Text.Contains("[") Or txtname.Text.Contains("]")) Then
                 MessageBox.Show("Please Enter valid Contact Name", "Address Book", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtname.Focus()
                 Return False
-            ElseIf Trim(txtCity.Text.Contains("_") Or txtCity.Text.Contains("%") Or txtCity.Text.Contains("[") Or txtCity.Text.Contains("]")) Then
+            ElseIf (txtCity.Text.Contains("_") Or txtCity.Text.Contains("%") Or txtCity.Text.Contains("[") Or txtCity.Text.Contains("]")) Then
                 MessageBox.Show("Please Enter valid City", "Address Book", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtCity.Focus()
                 Return False
-            ElseIf Trim(txtAddress.Text.Contains("_") Or txtAddress.Text.Contains("%") Or txtAddress.Text.Contains("[") Or txtAddress.Text.Contains("]")) Then
+            ElseIf (txtAddress.Text.Contains("_") Or txtAddress.Text.Contains("%") Or txtAddress.Text.Contains("[") Or txtAddress.Text.Contains("]")) Then
                 MessageBox.Show("Please Enter valid Address", "Address Book", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtAddress.Focus()
                 Return False
@@ -211,13 +208,12 @@ Public Class frmNewAddress
                         Return False
                     End If
                 Next i
-                Dim temp() As String = strMob.Split(",")
-                For i = 0 To temp.Length - 1
-                    Dim TEXT As String = temp(i).ToString()
-                    If TEXT.Length > 0 Then
+                Dim segments() As String = strMob.Split(",")
+                For i = 0 To segments.Length - 1
+                    If segments(i).Length > 0 Then
                         ' A '+' is allowed only as the first character of a segment. For example
                         ' "+919876" passes and "91+9876" fails.
-                        If temp(i).Substring(1).Contains("+") Then
+                        If segments(i).Substring(1).Contains("+") Then
                             Return False
                         End If
                     Else

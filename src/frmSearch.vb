@@ -37,7 +37,7 @@ Public Class frmSearch
             If Trim(txtSearch.Text) <> "" Then
                 ' _, %, [ and ] are LIKE wildcards, so they are rejected to keep the search a
                 ' plain prefix match.
-                If Trim(txtSearch.Text.Contains("_")) = False And Trim(txtSearch.Text.Contains("%")) = False And Trim(txtSearch.Text.Contains("[")) = False And Trim(txtSearch.Text.Contains("]")) = False Then
+                If txtSearch.Text.Contains("_") = False And txtSearch.Text.Contains("%") = False And txtSearch.Text.Contains("[") = False And txtSearch.Text.Contains("]") = False Then
                     Dim SearchCommand As String
                     ' The column name is concatenated from cmbField, a drop-down list limited to
                     ' Name, Address, City and MobileNo. The typed text goes only through the

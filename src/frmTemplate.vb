@@ -573,14 +573,14 @@ Public Class frmTemplate
                     txtCategory.Focus()
                     Exit Sub
                 Else
-                    Dim CateAdp2 As OleDbDataAdapter
-                    Dim CateDs2 As DataSet
+                    Dim CateAdp As OleDbDataAdapter
+                    Dim CateDs As DataSet
                     ' In add mode any existing category with the same name, as it is saved (trimmed),
                     ' blocks the insert.
-                    CateAdp2 = New OleDbDataAdapter("select CategoryName from CategoryMaster where Categoryname='" & Trim(txtCategory.Text.Replace("'", "''")) & "'", cn)
-                    CateDs2 = New DataSet()
-                    CateAdp2.Fill(CateDs2)
-                    If CateDs2.Tables(0).Rows.Count > 0 Then
+                    CateAdp = New OleDbDataAdapter("select CategoryName from CategoryMaster where Categoryname='" & Trim(txtCategory.Text.Replace("'", "''")) & "'", cn)
+                    CateDs = New DataSet()
+                    CateAdp.Fill(CateDs)
+                    If CateDs.Tables(0).Rows.Count > 0 Then
                         MessageBox.Show("Duplicate Category Not allowed", "Template", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         txtCategory.Focus()
                         Exit Sub
@@ -594,14 +594,14 @@ Public Class frmTemplate
                     txtCategory.Focus()
                     Exit Sub
                 Else
-                    Dim CateAdp2 As OleDbDataAdapter
-                    Dim CateDs2 As DataSet
+                    Dim CateAdp As OleDbDataAdapter
+                    Dim CateDs As DataSet
                     ' In edit mode the category's own row is excluded, so saving it unchanged is
                     ' allowed.
-                    CateAdp2 = New OleDbDataAdapter("select CategoryName from CategoryMaster where Categoryname='" & Trim(txtCategory.Text.Replace("'", "''")) & "' and CategoryID<>" & lngCatID & "", cn)
-                    CateDs2 = New DataSet()
-                    CateAdp2.Fill(CateDs2)
-                    If CateDs2.Tables(0).Rows.Count > 0 Then
+                    CateAdp = New OleDbDataAdapter("select CategoryName from CategoryMaster where Categoryname='" & Trim(txtCategory.Text.Replace("'", "''")) & "' and CategoryID<>" & lngCatID & "", cn)
+                    CateDs = New DataSet()
+                    CateAdp.Fill(CateDs)
+                    If CateDs.Tables(0).Rows.Count > 0 Then
                         MessageBox.Show("Duplicate Category Not allowed", "Template", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         txtCategory.Focus()
                         Exit Sub
@@ -660,10 +660,10 @@ Public Class frmTemplate
         End If
     End Sub
     ''' <summary>
-    ''' This is wired to KeyUp despite its name. By then Up and Down have already moved the current
-    ''' row, so the templates loaded belong to the newly selected category.
+    ''' By KeyUp, Up and Down have already moved the current row, so the templates loaded belong to
+    ''' the newly selected category.
     ''' </summary>
-    Private Sub dtgCategory_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgCategory.KeyUp
+    Private Sub dtgCategory_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dtgCategory.KeyUp
         Try
             If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
                 Call GetTemplates(dtgCategory.CurrentRow.Cells("CategoryID").Value)
@@ -688,13 +688,12 @@ Public Class frmTemplate
     ''' </summary>
     Private Sub txtMessage_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMessage.TextChanged
         Dim tChar As String = ""
-        Dim intEnterCount, intCharCount As Short
-        Dim MessageLen As Double
+        Dim intEnterCount As Short
         Dim k As Short
         Dim intLen, intStart As Long
         Dim strFullMsg, strpart As String
         strFullMsg = ""
-        intEnterCount = 0 : intCharCount = 0
+        intEnterCount = 0
         intStart = 0
         intLen = 155
 
@@ -724,8 +723,6 @@ Public Class frmTemplate
             ' The text is collapsed to LF before Mid so each line break takes one position in the
             ' 150-character cut. It is expanded back to CR LF before being written to the box.
             strFullMsg = Replace(txtMessage.Text, vbCrLf, vbLf)
-            MessageLen = Len(txtMessage.Text) / 150
-            MessageLen = Math.Ceiling(MessageLen)
             strpart = Mid(strFullMsg, 1 + intStart, intLen)
             txtMessage.Text = Replace(strpart, vbLf, vbCrLf)
         End If

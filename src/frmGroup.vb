@@ -15,8 +15,6 @@ Public Class frmGroup
     ''' adjusts or resets r itself sets the flag first.
     ''' </summary>
     Dim Addload As Boolean
-    Dim Snd As Object 'Sender As System.Object
-    Dim Ebtn As System.EventArgs 'E As System.EventArgs
 
 
     Private Sub frmGroup_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
@@ -119,9 +117,8 @@ Public Class frmGroup
                         Next
                     Next
                     ' Reuses the add button's logic, so each matched contact is copied once and
-                    ' ChkNameAvailable stops duplicates. Snd and Ebtn are never assigned, and
-                    ' btnAdd_Click reads neither argument.
-                    btnAdd_Click(Snd, Ebtn)
+                    ' ChkNameAvailable stops duplicates. btnAdd_Click reads neither argument.
+                    btnAdd_Click(Nothing, Nothing)
                     ' Leaves no address book rows highlighted, so a later ">" click adds only what
                     ' the user picks next.
                     ClearSelection()

@@ -638,8 +638,6 @@ Public Class frmSendSMS
                         intNxtLetter = 70
                         StrMessage = ""
                         StrMess = Replace(txtMessage.Text, vbNewLine, Chr(10))
-                        intcntr = Len(txtMessage.Text) / 70
-                        intcntr = System.Math.Ceiling(intcntr)
                         StrMessage = Mid(StrMess, intFirstLetter + 1, intNxtLetter)
                         txtMessage.Text = Replace(StrMessage, Chr(10), vbNewLine)
                     End If

@@ -165,10 +165,10 @@ Public Class frmAddressBook
         Next
         Return False
     End Function
-    Private Sub FillGroup(ByVal strChr1 As String)
+    Private Sub FillGroup(ByVal strChr As String)
         Try
             Dim da As OleDb.OleDbDataAdapter
-            If strChr1 = "All" Then
+            If strChr = "All" Then
                 ' AddressCount counts only group members whose GroupDetail row is not deleted.
                 ' Deleting a contact here also flags its GroupDetail rows, so the count drops with
                 ' it.
@@ -181,7 +181,7 @@ Public Class frmAddressBook
                                    "FROM GroupMaster AS GM where GM.IsDeleted = 0 and GM.GroupName like ? order by GM.GroupName", cn)
                 ' Positional parameter as in FillGrid: "@GroupName" is only a label, and "B"
                 ' becomes "B%".
-                da.SelectCommand.Parameters.AddWithValue("@GroupName", strChr1 & "%")
+                da.SelectCommand.Parameters.AddWithValue("@GroupName", strChr & "%")
             End If
             Dim ds As New DataSet
             da.Fill(ds)

@@ -6,22 +6,14 @@ Module UI
     ''' </summary>
     Function Answer(ByVal action As Action, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
         Dim texts As New List(Of String)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If frm.GetType().Name = "MessageBoxForm" AndAlso frm.Visible Then
-                        texts.Add(frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
-                        frm.DialogResult = reply
-                    End If
-                Next
-            End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
+        WhileTicking(Sub(timer)
+                         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                             If frm.GetType().Name = "MessageBoxForm" AndAlso frm.Visible Then
+                                 texts.Add(frm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm))
+                                 frm.DialogResult = reply
+                             End If
+                         Next
+                     End Sub, action)
         Return texts
     End Function
 
@@ -32,21 +24,13 @@ Module UI
         Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim fileName As ComboBox = GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog)
         Dim open As Button = GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog)
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                If fileName.FindForm() IsNot Nothing AndAlso fileName.FindForm().Visible Then
-                    timer.Stop()
-                    fileName.Text = path
-                    open.PerformClick()
-                End If
-            End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
+        WhileTicking(Sub(timer)
+                         If fileName.FindForm() IsNot Nothing AndAlso fileName.FindForm().Visible Then
+                             timer.Stop()
+                             fileName.Text = path
+                             open.PerformClick()
+                         End If
+                     End Sub, action)
     End Sub
 
     ''' <summary>
@@ -54,17 +38,24 @@ Module UI
     ''' clicked.
     ''' </summary>
     Sub TypeInto(ByVal title As String, ByVal text As String, ByVal action As Action)
+        WhileTicking(Sub(timer)
+                         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                             If frm.Text = title AndAlso frm.Visible AndAlso frm.Controls.OfType(Of TextBox).Any() Then
+                                 timer.Stop()
+                                 frm.Controls.OfType(Of TextBox).First().Text = text
+                                 frm.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                             End If
+                         Next
+                     End Sub, action)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer calls onTick every 50 ms; a message box's or dialog's modal
+    ''' loop keeps it ticking.
+    ''' </summary>
+    Private Sub WhileTicking(ByVal onTick As Action(Of Timer), ByVal action As Action)
         Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick,
-            Sub()
-                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If frm.Text = title AndAlso frm.Visible AndAlso frm.Controls.OfType(Of TextBox).Any() Then
-                        timer.Stop()
-                        frm.Controls.OfType(Of TextBox).First().Text = text
-                        frm.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
-                    End If
-                Next
-            End Sub
+        AddHandler timer.Tick, Sub() onTick(timer)
         timer.Start()
         Try
             action()
